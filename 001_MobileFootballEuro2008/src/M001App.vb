@@ -99,7 +99,7 @@ Public Function stringClearLFCR(ByRef pSTRING As String) As String
     pSTRING = pSTRING.Trim()
 End Function
 Public Function getAppPath() As String
-    Dim tAPPpath As String = Trim(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.GetName.CodeBase.ToString))
+    Dim tAPPpath As String = Trim(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location))
     Return tAPPpath
 End Function
 
@@ -110,7 +110,7 @@ End Function
 Public Function imageLoadFile(ByVal pFILEname As String) As Image
     On Error Resume Next
     Dim tFILEimage As String = getImgPath() & "\" & pFILEname
-    Dim tNEWimage As Image = New Bitmap(tFILEimage)
+    Dim tNEWimage As Image = New Bitmap(File.OpenRead(tFILEimage))
     Return (tNEWimage)
 End Function
 Public Sub imageLoadResource()

@@ -333,7 +333,7 @@ Module modApp
     Public Function getAppPath() As String
         ' Returns the folder of the executable with no trailing backslash, so callers add "\"
         ' themselves.
-        Return Trim(Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase.ToString))
+        Return Trim(Path.GetDirectoryName(Assembly.GetExecutingAssembly().Location))
 
     End Function
     Public Function getImgPath() As String
@@ -363,7 +363,7 @@ Module modApp
     Public Function imageLoadFile(ByVal pFILEname As String) As Image
         Dim vFILEname As String = getImgPath() & "\" & pFILEname
         ' Throws if the file is missing or is not a readable image.
-        Dim vSALVA As New Bitmap(vFILEname)
+        Dim vSALVA As New Bitmap(File.OpenRead(vFILEname))
 
         imageLoadFile = vSALVA
     End Function
