@@ -82,7 +82,7 @@ Public Class clJogo
         End Select
 
         IDlocal = CInt("0" & TMPinfo(2))
-        Local = Translate.IDestadios(IDlocal)
+        Local = Translate.getLocalDesc(IDlocal)
     End Sub
 
     ''' <summary>

@@ -1,5 +1,5 @@
 Public Class clMiniLiga
-    Public Const URL As String = "http:\\www.obrivel.net/mf/"
+    Public Const URL As String = "http://www.obrivel.net/mf/"
 
     Public Enviar As Boolean = False
     Public AEnviar As String = ""
@@ -72,7 +72,7 @@ Public Class clMiniLiga
         USERpasswd = pPASSWORD
         Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.USER", USERname)
         Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS", USERpasswd)
-        Dim URL As String = "http:\\www.obrivel.net/mf/login.aspx?username=" & pNOME & "&password=" & pPASSWORD & "&appid=" & gAPPid & "&so=wm"
+        Dim URL As String = "http://www.obrivel.net/mf/login.aspx?username=" & pNOME & "&password=" & pPASSWORD & "&appid=" & gAPPid & "&so=wm"
         If gSMARTPHONE Then
             URL = URL & "standard"
         End If
@@ -93,7 +93,7 @@ Public Class clMiniLiga
         Return USERid
     End Function
     Public Function sendAposta(ByVal pJOGOid As Integer, ByVal pGOLOS1 As String, ByVal pGOLOS2 As String) As Boolean
-        Dim URL As String = "http:\\www.obrivel.net/mf/aposta.aspx?userID=" & USERid & "&jogoid=" & pJOGOid & "&golos1=" & pGOLOS1 & "&golos2=" & pGOLOS2
+        Dim URL As String = "http://www.obrivel.net/mf/aposta.aspx?userID=" & USERid & "&jogoid=" & pJOGOid & "&golos1=" & pGOLOS1 & "&golos2=" & pGOLOS2
         Dim results = httpRead(URL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False
@@ -103,7 +103,7 @@ Public Class clMiniLiga
 
     End Function
     Public Function getHallOfFame() As Boolean
-        Dim URL As String = "http:\\www.obrivel.net/mf/halloffame.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
+        Dim URL As String = "http://www.obrivel.net/mf/halloffame.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
         Dim results = httpRead(URL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False
@@ -113,7 +113,7 @@ Public Class clMiniLiga
     End Function
 
     Public Function getListaApostas() As Boolean
-        Dim URL As String = "http:\\www.obrivel.net/mf/listaApostas.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
+        Dim URL As String = "http://www.obrivel.net/mf/listaApostas.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
         Dim results = httpRead(URL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False

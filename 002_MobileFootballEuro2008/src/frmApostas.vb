@@ -128,7 +128,7 @@ Public Class frmApostas
 
         iINDEX = modApp.gLIGA.getNextJogo
         ' When no next match exists, nothing is loaded and lINDEX keeps its old value.
-        If iINDEX >= modApp.gLIGA.JogosAll.Length Then Exit Sub
+        If iINDEX < 0 Or iINDEX >= modApp.gLIGA.JogosAll.Length Then Exit Sub
 
         modApp.gMINIliga.Load()
 

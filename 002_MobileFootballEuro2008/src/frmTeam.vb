@@ -168,9 +168,9 @@ Public Class frmTeam
 
                     EQUIPAdata = gLIGA.Results(EQUIPAid).Split(";")
 
-                    ' Entries are cached in gLIGA.Equipa. loadEquipa reuses an entry created here
-                    ' as it is and only builds one when it is missing.
-                    If gLIGA.Equipa(EQUIPAid) Is Nothing Then gLIGA.Equipa(EQUIPAid) = New clEquipa(EQUIPAid, False)
+                    ' Entries are cached in gLIGA.Equipa, full, since loadEquipa reuses an entry
+                    ' created here and loadStats shows its wins, draws and losses.
+                    If gLIGA.Equipa(EQUIPAid) Is Nothing Then gLIGA.Equipa(EQUIPAid) = New clEquipa(EQUIPAid, True)
                     EQUIPA = gLIGA.Equipa(EQUIPAid)
                     ' Column 0 (Bandeira) holds ID - 1 and serves as the row key: loadEquipa,
                     ' teamMove and alsTeams_MouseUp add 1 to it to get the team ID. Selected

@@ -8,7 +8,7 @@ Module winAPI
 
     Declare Auto Function SetCapture Lib "Coredll" (ByVal hWND As IntPtr) As IntPtr
     Declare Auto Function GetCapture Lib "Coredll" () As IntPtr
-    Declare Auto Function FindWindow Lib "Coredll" (ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
+    Declare Auto Function FindWindow Lib "Coredll" (<MarshalAs(UnmanagedType.LPTStr)> ByVal lpClassName As String, ByVal lpWindowName As String) As IntPtr
     Public Declare Function SetForegroundWindow Lib "coredll.dll" (ByVal hwnd As IntPtr) As Boolean
     Public Declare Function SetWindowPos Lib "coredll.dll" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, _
         ByVal X As Integer, ByVal Y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal uFlags As Integer) As Boolean
