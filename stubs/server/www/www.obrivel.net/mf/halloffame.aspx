@@ -1,0 +1,1 @@
+1;1;Espanha;120;45|1;2;Portugal;98;40|2;1;Adepto;30;12|

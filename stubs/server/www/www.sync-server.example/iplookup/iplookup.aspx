@@ -1,0 +1,1 @@
+PT;Portugal;11;Lisboa
