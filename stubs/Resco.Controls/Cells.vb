@@ -138,16 +138,23 @@ Public Class RowTemplate
     Friend Function HeightFor(ByVal pROW As Row, ByVal pWIDTH As Integer) As Integer
         Dim vHEIGHT As Integer = Height
         For Each vCELL As Cell In CellTemplates
-            If vCELL.AutoHeight AndAlso TypeOf vCELL Is TextCell Then
-                Dim b As Rectangle = vCELL.Bounds
-                Dim vTEXT As String = CType(vCELL, TextCell).Text(vCELL.GetData(pROW))
-                If vTEXT <> "" Then
-                    Dim vSIZE As Size = TextRenderer.MeasureText(vTEXT, CType(vCELL, TextCell).TextFont, New Size(If(b.Width < 0, pWIDTH - b.X, b.Width), 0), TextFormatFlags.WordBreak)
-                    vHEIGHT = Math.Max(vHEIGHT, b.Y + vSIZE.Height)
-                End If
-            End If
+            vHEIGHT = Math.Max(vHEIGHT, CellBounds(vCELL, pROW, New Rectangle(0, 0, pWIDTH, Height)).Bottom)
         Next
         Return vHEIGHT
+    End Function
+
+    ''' <summary>
+    ''' A cell's rectangle in the row; an AutoHeight text cell grows to the height of its text.
+    ''' </summary>
+    Private Function CellBounds(ByVal pCELL As Cell, ByVal pROW As Row, ByVal pRECT As Rectangle) As Rectangle
+        Dim b As Rectangle = pCELL.Bounds
+        Dim vRECT As New Rectangle(pRECT.X + b.X, pRECT.Y + b.Y, If(b.Width < 0, pRECT.Width - b.X, b.Width), If(b.Height < 0, pRECT.Height - b.Y, b.Height))
+        If pCELL.AutoHeight AndAlso TypeOf pCELL Is TextCell Then
+            Dim vTEXT As TextCell = CType(pCELL, TextCell)
+            Dim vSIZE As Size = TextRenderer.MeasureText(vTEXT.Text(pCELL.GetData(pROW)), vTEXT.TextFont, New Size(vRECT.Width, 0), TextFormatFlags.WordBreak)
+            vRECT.Height = Math.Max(vRECT.Height, vSIZE.Height)
+        End If
+        Return vRECT
     End Function
 
     Friend Sub Draw(ByVal g As Graphics, ByVal pROW As Row, ByVal pRECT As Rectangle)
@@ -157,9 +164,7 @@ Public Class RowTemplate
             End Using
         End If
         For Each vCELL As Cell In CellTemplates
-            Dim b As Rectangle = vCELL.Bounds
-            Dim vRECT As New Rectangle(pRECT.X + b.X, pRECT.Y + b.Y, If(b.Width < 0, pRECT.Width - b.X, b.Width), If(b.Height < 0 Or vCELL.AutoHeight, pRECT.Height - b.Y, b.Height))
-            vCELL.Draw(g, vRECT, vCELL.GetData(pROW), If(vCELL.ForeColor.IsEmpty, ForeColor, vCELL.ForeColor))
+            vCELL.Draw(g, CellBounds(vCELL, pROW, pRECT), vCELL.GetData(pROW), If(vCELL.ForeColor.IsEmpty, ForeColor, vCELL.ForeColor))
         Next
     End Sub
 End Class
