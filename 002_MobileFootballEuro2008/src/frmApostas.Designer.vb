@@ -439,6 +439,7 @@ Partial Class frmApostas
         Me.Controls.Add(Me.pnlID)
         Me.Controls.Add(Me.pnlKeyb)
         Me.Controls.Add(Me.pnlTabs)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuApostas
         Me.Text = "ObriVel Mobile Football"
     End Sub

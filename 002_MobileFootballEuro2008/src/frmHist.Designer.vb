@@ -197,6 +197,7 @@ Partial Class frmHist
         '
         Me.Controls.Add(Me.alsHist)
         Me.Controls.Add(Me.pnlTabs)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuHist
         Me.Text = "Mobile Football"
 

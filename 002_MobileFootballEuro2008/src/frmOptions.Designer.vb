@@ -243,6 +243,7 @@ Partial Class frmOptions
         Me.Controls.Add(Me.pnlTab1)
         Me.Controls.Add(Me.pnlTabs)
         Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuOptions
         Me.MinimizeBox = False
         Me.Text = "Futebol no Bolso - Preferências"

@@ -350,6 +350,7 @@ Partial Class frmStadiums
         Me.Controls.Add(Me.pnlFoto)
         Me.Controls.Add(Me.pnlTabs)
         Me.Controls.Add(Me.alsStats)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuStadiums
         Me.Text = "Mobile Football"
 

@@ -212,6 +212,7 @@ Partial Public Class frmStats
         Me.Controls.Add(Me.alsRank)
         Me.Controls.Add(Me.alsStats)
         Me.Controls.Add(Me.pnlTabs)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuStats
         Me.Text = "Mobile Football"
 

@@ -211,6 +211,7 @@ Partial Class frmSync
         Me.Controls.Add(Me.pnlAdvert)
         Me.Controls.Add(Me.pnlTabs)
         Me.Controls.Add(Me.lstSync)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuSync
         Me.Text = "TechDays 2008"
 

@@ -630,6 +630,7 @@ Partial Class frmTeam
         Me.Controls.Add(Me.pnlTabs)
         Me.Controls.Add(Me.alsStats)
         Me.Controls.Add(Me.alsJogos)
+        Me.ClientSize = New System.Drawing.Size(240, 294)
         Me.Menu = Me.mnuTeams
         Me.Text = "Mobile Football"
 
