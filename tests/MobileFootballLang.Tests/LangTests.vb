@@ -56,4 +56,19 @@ Public Class LangTests
         Assert.Equal(2, Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Lang"))
     End Sub
 
+    <Fact>
+    Public Sub TheLanguagesFollowABlankEntryAndNoChoiceLoadsTheFirst()
+        Environment.SetEnvironmentVariable("COREDLL_REGISTRY", Path.Combine(Path.GetTempPath(), "mf-registry-" & Guid.NewGuid().ToString("N")))
+        Dim t As New translateClass
+        Assert.Equal(3, t.langCount)
+        Assert.Equal({"", "Português", "English"}, t.langDesc)
+        Assert.Equal({"0", "", "Escolha o idioma"}, {CStr(t.id), t.lang, t.langLBLs(1)})
+        Assert.StartsWith("frmMenu;Euro 2008;Menu;Notícias", t.forms(0))
+
+        Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "Lang", 2)
+        t = New translateClass
+        Assert.Equal({"2", "English"}, {CStr(t.id), t.lang})
+        Assert.StartsWith("frmMenu;Euro 2008;Menu;News", t.forms(0))
+    End Sub
+
 End Class
