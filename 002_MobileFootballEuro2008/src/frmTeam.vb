@@ -544,7 +544,7 @@ Public Class frmTeam
                 End If
             Next
 
-            .DataRows.Add(New Resco.Controls.Row(4, lTEMPLATEstatsSEL + 4, New String() {"", "", "", "", "", "", "", 99, 99}))
+            .DataRows.Add(New Resco.Controls.Row(4, lTEMPLATEjogosSEL + 4, New String() {"", "", "", "", "", "", "", 99, 99}))
 
         End With
 

@@ -142,6 +142,8 @@ Public Class JobTests
                                                         f.mnuBtn1.PerformClick()
                                                     End Sub)
         Assert.Equal({"1Notícias actualizadas", "1História", "1Apostas enviadas"}, vSYNC.lstResult.DataRows.Select(Function(r) r.StringData(0) & r.StringData(1)))
+        Assert.Equal("Lisboa", vSYNC.GetType().GetField("lLOCcidade", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(vSYNC))
+        Assert.Equal(File.ReadAllText(Path.Combine(SiteDir, "www.sync-server.example", "backoffice", "publ", "get1.html")), File.ReadAllText(Path.Combine(AppData, "ads.dat")))
         Assert.Equal({"Rússia e Turquia nas meias-finais", "Espanha campeã da Europa"}.Reverse(), Texts(gfMENU.alsNews, 0))
         Assert.Equal(4, fileReadEx(Path.Combine(AppData, "historia.dat")).Length)
         Assert.StartsWith("002;001;", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers"))
