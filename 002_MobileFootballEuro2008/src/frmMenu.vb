@@ -89,14 +89,20 @@ Public Class frmMenu
     ''' out.
     ''' </summary>
     Public Sub loadListResm()
-        Dim vINDEX As Integer
+        ' A match of JogosOrd under its title; no match (-1) adds nothing.
+        Dim vJOGO = Sub(pTITULO As String, pINDEX As Integer)
+                        If pINDEX < 0 Then Exit Sub
+                        gJOGO.Load(gLIGA.JogosOrd(pINDEX), ",")
+                        alsResm.DataRows.Add(New Row(0, 0, New String() {pTITULO}))
+                        alsResm.DataRows.Add(New Row(2, 2, New String() {gJOGO.Equipa1, gJOGO.Hora, gJOGO.Equipa2, gJOGO.DataDescr() & gJOGO.Local, gJOGO.Bandeira1, gJOGO.Bandeira2}))
+                    End Sub
 
         With alsResm
             .SuspendRedraw()
             .DataRows.Clear()
             .DataRows.Add(New Row(1, 1, New String() {lLASTupdated}))
 
-            vINDEX = gLIGA.getNextJogo()
+            Dim vINDEX As Integer = gLIGA.getNextJogo()
             If gLIGA.JogoEmCurso AndAlso gLIGA.getLiveResult() Then
                 gJOGO.Load(gLIGA.JogosOrd(gLIGA.LiveJogoID), ",")
                 .DataRows.Add(New Row(0, 0, New String() {lLABELS(8) & " (" & gLIGA.LiveTime & "')"}))
@@ -104,18 +110,8 @@ Public Class frmMenu
                 If gLIGA.LiveMarcadores <> "" Then .DataRows.Add(New Row(1, 1, New String() {gLIGA.LiveMarcadores}))
             End If
 
-            If vINDEX >= 0 Then
-                gJOGO.Load(gLIGA.JogosOrd(vINDEX), ",")
-                .DataRows.Add(New Row(0, 0, New String() {lLABELS(7)}))
-                .DataRows.Add(New Row(2, 2, New String() {gJOGO.Equipa1, gJOGO.Hora, gJOGO.Equipa2, gJOGO.DataDescr() & gJOGO.Local, gJOGO.Bandeira1, gJOGO.Bandeira2}))
-            End If
-
-            If gCNFmyTeam > 0 Then vINDEX = gLIGA.getNextJogo(gCNFmyTeam) Else vINDEX = -1
-            If vINDEX >= 0 Then
-                gJOGO.Load(gLIGA.JogosOrd(vINDEX), ",")
-                .DataRows.Add(New Row(0, 0, New String() {lLABELS(9) & " " & Translate.Equipas(gCNFmyTeam)}))
-                .DataRows.Add(New Row(2, 2, New String() {gJOGO.Equipa1, gJOGO.Hora, gJOGO.Equipa2, gJOGO.DataDescr() & gJOGO.Local, gJOGO.Bandeira1, gJOGO.Bandeira2}))
-            End If
+            vJOGO(lLABELS(7), vINDEX)
+            If gCNFmyTeam > 0 Then vJOGO(lLABELS(9) & " " & Translate.Equipas(gCNFmyTeam), gLIGA.getNextJogo(gCNFmyTeam))
             .ResumeRedraw()
         End With
     End Sub
