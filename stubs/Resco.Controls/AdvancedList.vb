@@ -157,28 +157,31 @@ Public Class AdvancedList
 
     Public ReadOnly Property TopRowIndex As Integer
         Get
-            Dim vINDEX As Integer = 0, vY As Integer = 0
-            TopRow(vINDEX, vY)
-            Return vINDEX
+            Return RowIndexAt(lTOP, 0)
         End Get
     End Property
 
     ''' <summary>Pixels of the top row hidden above the list.</summary>
     Public ReadOnly Property TopRowOffset As Integer
         Get
-            Dim vINDEX As Integer = 0, vY As Integer = 0
-            TopRow(vINDEX, vY)
+            Dim vY As Integer = 0
+            RowIndexAt(lTOP, vY)
             Return lTOP - vY
         End Get
     End Property
 
-    Private Sub TopRow(ByRef pINDEX As Integer, ByRef pY As Integer)
-        pY = 0
-        For pINDEX = 0 To DataRows.Count - 1
-            If pY + DataRows(pINDEX).Height > lTOP Then Exit Sub
-            pY += DataRows(pINDEX).Height
+    ''' <summary>
+    ''' The index of the row that covers pY, counted from the top of the first row (DataRows.Count
+    ''' below the last); pTOP receives where that row starts.
+    ''' </summary>
+    Private Function RowIndexAt(ByVal pY As Integer, ByRef pTOP As Integer) As Integer
+        pTOP = 0
+        For i As Integer = 0 To DataRows.Count - 1
+            If pTOP + DataRows(i).Height > pY Then Return i
+            pTOP += DataRows(i).Height
         Next
-    End Sub
+        Return DataRows.Count
+    End Function
 
     Public Sub SuspendRedraw()
         lSUSPEND += 1
@@ -260,12 +263,9 @@ Public Class AdvancedList
     End Function
 
     Private Function RowAt(ByVal pY As Integer) As Row
-        Dim vY As Integer = HeaderHeight() - lTOP
-        For Each vROW As Row In DataRows
-            If pY >= vY AndAlso pY < vY + vROW.Height Then Return vROW
-            vY += vROW.Height
-        Next
-        Return Nothing
+        If pY < HeaderHeight() Then Return Nothing
+        Dim vINDEX As Integer = RowIndexAt(pY - HeaderHeight() + lTOP, 0)
+        Return If(vINDEX < DataRows.Count, DataRows(vINDEX), Nothing)
     End Function
 
     Private Sub lSCROLL_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles lSCROLL.Scroll
