@@ -149,7 +149,7 @@ Public Class frmApostas
             End With
 
             ' Proximo Jogo
-            If iINDEX < modApp.gLIGA.JogosOrd.Length - 1 Then
+            If iINDEX < modApp.gLIGA.JogosOrd.Length - 2 Then
 
                 modApp.gJOGO.Load(modApp.gLIGA.JogosOrd(iINDEX + 1), ",")
                 With .DataRows

@@ -208,6 +208,25 @@ Public Class JobTests
     End Sub
 
     <Fact>
+    Public Sub MiniLeagueWithTheFinalNextShowsItAloneAndTakesItsBet()
+        Reset()
+        Matches(-30, 20)
+        Start()
+        Open(Of frmApostas)(4, Sub(f)
+                                   f.txtNome.Text = "adepto"
+                                   f.txtPass.Text = "euro2008"
+                                   f.mnuBtn1.PerformClick()
+                                   Assert.Equal({"Portugal"}, Texts(f.alsJogos, 0))
+                                   For Each c As Char In "21"
+                                       Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs(c))
+                                   Next
+                                   f.mnuBtn1.PerformClick()
+                               End Sub)
+        Assert.Equal({"2", "1"}, File.ReadAllText(Path.Combine(AppData, "Apostas.dat")).Split(";"c).Skip(2).Take(2))
+        Assert.Equal(";1;", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar"))
+    End Sub
+
+    <Fact>
     Public Sub LiveResultOfTheMatchInProgressReachesTheSummary()
         Reset()
         Matches(-1, 20)
