@@ -71,8 +71,9 @@ Public Class clMiniLiga
         USERname = pNOME
         USERpasswd = pPASSWORD
         Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.USER", USERname)
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS", USERpasswd)
-        Dim URL As String = "http://www.obrivel.net/mf/login.aspx?username=" & pNOME & "&password=" & pPASSWORD & "&appid=" & gAPPid & "&so=wm"
+        ' The password is kept in memory only, and one stored before is removed.
+        Registry.DelValue(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS")
+        Dim URL As String = "http://www.obrivel.net/mf/login.aspx?username=" & Uri.EscapeDataString(pNOME) & "&password=" & Uri.EscapeDataString(pPASSWORD) & "&appid=" & gAPPid & "&so=wm"
         If gSMARTPHONE Then
             URL = URL & "standard"
         End If

@@ -126,6 +126,10 @@ Public Class frmApostas
     Private Sub loadJogos()
         Dim iINDEX As Integer
 
+        ' The matches are built once per form instance, so scores typed and not yet saved, and
+        ' the cursor, stay through tab switches.
+        If Me.alsJogos.DataRows.Count > 0 Then Exit Sub
+
         iINDEX = modApp.gLIGA.getNextJogo
         ' When no next match exists, nothing is loaded and lINDEX keeps its old value.
         If iINDEX < 0 Or iINDEX >= modApp.gLIGA.JogosAll.Length Then Exit Sub
@@ -326,7 +330,7 @@ Public Class frmApostas
                 Call mAdvancedList.alsMoveNext(lLISTA)
 
             Case Keys.Enter
-                Call mnuBtn1_Click(Nothing, Nothing)
+                If Me.mnuBtn1.Enabled Then Call mnuBtn1_Click(Nothing, Nothing)
 
             ' Digits are left to KeyPress, so nothing happens here.
             Case Keys.NumPad0 To Keys.NumPad9, Keys.D0 To Keys.D9
@@ -515,7 +519,7 @@ Public Class frmApostas
     End Sub
 
     Private Sub pnlKeyb_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlKeyb.MouseDown
-        If e.X > 240 Then Exit Sub
+        If e.X > 240 Then lBUTTON = -1 : Exit Sub
 
         lBUTTONdown = True
         ' Each pad button is 20 px wide, so X 45 gives button 2. Buttons 0-9 are digits, 10
@@ -554,7 +558,8 @@ Public Class frmApostas
 
         lMODF = True
 
-        Me.mnuBtn1.Enabled = True
+        ' Only a typed digit allows Send.
+        Me.mnuBtn1.Enabled = lENVIAR
 
 
     End Sub
@@ -733,6 +738,8 @@ Public Class frmApostas
     Private Sub alsJogos_SelectRow()
 
         With Me.alsJogos
+            ' With no match left there is no row to select.
+            If .DataRows.Count = 0 Then Exit Sub
             ' If there is only one match row, a move to row 1 falls back to row 0.
             If lROW >= .DataRows.Count Then lROW = 0
 
@@ -753,6 +760,8 @@ Public Class frmApostas
 
     Private Sub alsJogos_SetRow(ByVal pGOLOS As String)
         With Me.alsJogos
+            ' With no match left there is no score to type.
+            If .DataRows.Count = 0 Then Exit Sub
             ' The digit replaces the whole score, so each score holds one digit. The cursor then
             ' moves home, away, next row home, next row away, and goes back to row 0 after the
             ' last row.

@@ -211,19 +211,43 @@ Public Class JobTests
     Public Sub MiniLeagueWithTheFinalNextShowsItAloneAndTakesItsBet()
         Reset()
         Matches(-30, 20)
+        Site("www.obrivel.net/mf/users.txt", "adepto;golo&bola 8;7;Adepto;Portugal;3")
+        Start()
+        Open(Of frmApostas)(4, Sub(f)
+                                   f.txtNome.Text = "adepto"
+                                   f.txtPass.Text = "golo&bola 8"
+                                   f.mnuBtn1.PerformClick()
+                                   Assert.Equal({"Portugal"}, Texts(f.alsJogos, 0))
+                                   ' A keypad digit, then a tap right of the keypad, which enters nothing.
+                                   For Each vX As Integer In {45, 250}
+                                       Run(f, "pnlKeyb_MouseDown", f.pnlKeyb, New MouseEventArgs(MouseButtons.Left, 1, vX, 10, 0))
+                                       Run(f, "pnlKeyb_MouseUp", f.pnlKeyb, New MouseEventArgs(MouseButtons.Left, 1, vX, 10, 0))
+                                   Next
+                                   ' The typed score and the cursor stay through a visit to the bets list.
+                                   Key(f, "frmAposta_KeyDown", Keys.F8)
+                                   Key(f, "frmAposta_KeyDown", Keys.F8)
+                                   Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs("1"c))
+                                   f.mnuBtn1.PerformClick()
+                               End Sub)
+        Assert.Equal({"2", "1"}, File.ReadAllText(Path.Combine(AppData, "Apostas.dat")).Split(";"c).Skip(2).Take(2))
+        Assert.Equal(";1;", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar"))
+        Assert.Equal("", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.PASS"))
+    End Sub
+
+    <Fact>
+    Public Sub MiniLeagueWithNoMatchLeftTakesNoBet()
+        Reset()
+        Matches(-30)
         Start()
         Open(Of frmApostas)(4, Sub(f)
                                    f.txtNome.Text = "adepto"
                                    f.txtPass.Text = "euro2008"
                                    f.mnuBtn1.PerformClick()
-                                   Assert.Equal({"Portugal"}, Texts(f.alsJogos, 0))
-                                   For Each c As Char In "21"
-                                       Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs(c))
-                                   Next
-                                   f.mnuBtn1.PerformClick()
+                                   Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs("2"c))
+                                   Key(f, "frmAposta_KeyDown", Keys.Enter)
+                                   Assert.True(f.Visible)
                                End Sub)
-        Assert.Equal({"2", "1"}, File.ReadAllText(Path.Combine(AppData, "Apostas.dat")).Split(";"c).Skip(2).Take(2))
-        Assert.Equal(";1;", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar"))
+        Assert.False(File.Exists(Path.Combine(AppData, "Apostas.dat")))
     End Sub
 
     <Fact>
