@@ -111,6 +111,7 @@ Public Class clMiniLiga
         End If
         HallOfFame = results.Split("|")
         fileWriteString(gAPPdata & "HallOfFame.dat", results)
+        Return True
     End Function
 
     Public Function getListaApostas() As Boolean
@@ -121,5 +122,6 @@ Public Class clMiniLiga
         End If
         ListaApostas = results.Split("|")
         fileWriteString(gAPPdata & "ListaApostas.dat", results)
+        Return True
     End Function
 End Class

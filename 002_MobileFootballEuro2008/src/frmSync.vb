@@ -396,6 +396,8 @@ Public Class frmSync
         Dim pOLDfiles As String = Registry.GetString(Registry.RootKey.LocalMachine, _
                 "Software\ObriVel\MobileFootballE2008", "syncVers", "001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;|")
 
+        ' A version list that cannot be read is reported and changes nothing.
+        If pFILE.StartsWith("ERRO") Then lFILES = lFILES & "0" & lLABELS(7) & "|" : Exit Sub
         If pFILE = pOLDfiles Then
             Exit Sub
         End If
@@ -430,7 +432,9 @@ Public Class frmSync
                 If pFILE.Equals("") Or pFILE.StartsWith("ERRO") Then
                     pNEWfiles = pNEWfiles & lVERSOESlocl(i) & ";"
                     lFILES = lFILES & "0" & lLABELSsync(i + 4) & "|"
-                    Exit For
+                    ' The files left are not fetched and keep their local versions.
+                    lVERSOESsite = lVERSOESlocl
+                    Continue For
                 Else
                     pNEWfiles = pNEWfiles & lVERSOESsite(i) & ";"
                 End If
@@ -577,7 +581,8 @@ Public Class frmSync
     Private Sub AdvertUpdate()
         Dim pADvalues() As String
 
-        If lADs.Length = 1 AndAlso lADs(0).Length < 5 Then
+        ' Entries shorter than five characters are skipped; a list of none else shows no ad.
+        If Not Array.Exists(lADs, Function(pAD) pAD.Length >= 5) Then
             Exit Sub
         Else
             If lADindex >= lADs.Length Then
@@ -600,6 +605,7 @@ Public Class frmSync
         lADurl = pADvalues(3)
 
         On Error Resume Next
+        If Not lADimg Is Nothing Then lADimg.Dispose() : lADimg = Nothing
         If System.IO.File.Exists(gAPPads & lADimage) Then
             lADimg = New Bitmap(gAPPads & lADimage)
         Else
@@ -610,7 +616,8 @@ Public Class frmSync
 
         waitEvents()
 
-        lADend = Now.Ticks + (lADtempo * 1000)
+        ' The display time is in seconds, and a tick is 100 ns.
+        lADend = Now.Ticks + (lADtempo * 1000 * TimeSpan.TicksPerMillisecond)
 
     End Sub
 

@@ -135,15 +135,20 @@ Public Class JobTests
         Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "ML.ID", 7)
         Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar", ";30;")
         File.WriteAllText(Path.Combine(AppData, "Apostas.dat"), String.Join(";", Enumerable.Range(0, 70).Select(Function(i) IIf(i = 60, "1", IIf(i = 61, "0", "")))))
+        Site("www.sync-server.example/backoffice/publ/get1.html", "600;Euro 2008 no telemovel;ad1.png;http://www.obrivel.example/|")
         Start()
-        Dim vSYNC As frmSync = Open(Of frmSync)(5, Sub(f)
+        Dim vSYNC As frmSync = Nothing
+        Dim vFIELD = Function(pNAME As String) vSYNC.GetType().GetField(pNAME, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(vSYNC)
+        vSYNC = Open(Of frmSync)(5, Sub(f)
                                                         f.lstSync.SelectedRow = f.lstSync.DataRows(0)
                                                         Key(f, "frmSync_KeyUp", Keys.Enter)
                                                         f.mnuBtn1.PerformClick()
                                                     End Sub)
         Assert.Equal({"1Notícias actualizadas", "1História", "1Apostas enviadas"}, vSYNC.lstResult.DataRows.Select(Function(r) r.StringData(0) & r.StringData(1)))
-        Assert.Equal("Lisboa", vSYNC.GetType().GetField("lLOCcidade", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(vSYNC))
+        Assert.Equal("Lisboa", vFIELD("lLOCcidade"))
         Assert.Equal(File.ReadAllText(Path.Combine(SiteDir, "www.sync-server.example", "backoffice", "publ", "get1.html")), File.ReadAllText(Path.Combine(AppData, "ads.dat")))
+        ' The ad stays for its 600 seconds.
+        Assert.True(CLng(vFIELD("lADend")) > Now.Ticks)
         Assert.Equal({"Rússia e Turquia nas meias-finais", "Espanha campeã da Europa"}.Reverse(), Texts(gfMENU.alsNews, 0))
         Assert.Equal(4, fileReadEx(Path.Combine(AppData, "historia.dat")).Length)
         Assert.StartsWith("002;001;", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers"))
@@ -151,12 +156,25 @@ Public Class JobTests
         Assert.Equal("", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar"))
         Assert.Equal(File.ReadAllText(Path.Combine(SiteDir, "www.obrivel.net", "mf", "halloffame.aspx")), File.ReadAllText(Path.Combine(AppData, "HallOfFame.dat")))
         Assert.True(File.Exists(Path.Combine(AppData, "ListaApostas.dat")))
+        Assert.True(gMINIliga.getListaApostas())
+        Assert.True(gMINIliga.getHallOfFame())
         Assert.Equal(gCNFlastUpdt, Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "LastUpdated"))
         Assert.EndsWith(gCNFlastUpdt, gfMENU.alsResm.DataRows(0).StringData(0))
 
+        ' A file that fails keeps its version and those of the files after it.
+        Dim vVERS As String = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers")
         Site("www.sync-server.example/backoffice/files/wm/versoes.html", "002;002;")
         vSYNC = Open(Of frmSync)(5, Sub(f) f.mnuBtn1.PerformClick())
         Assert.Equal({"0Jogos", "0Jogos e estatísticas"}, vSYNC.lstResult.DataRows.Select(Function(r) r.StringData(0) & r.StringData(1)))
+        Assert.Equal(vVERS, Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers"))
+
+        ' A version list that cannot be read changes no version, and an empty ad list shows no ad.
+        File.Delete(Path.Combine(SiteDir, "www.sync-server.example", "backoffice", "files", "wm", "versoes.html"))
+        Site("www.sync-server.example/backoffice/publ/get1.html", "|")
+        vSYNC = Open(Of frmSync)(5, Sub(f) f.mnuBtn1.PerformClick())
+        Assert.Equal({"0Jogos e estatísticas"}, vSYNC.lstResult.DataRows.Select(Function(r) r.StringData(0) & r.StringData(1)))
+        Assert.Equal(vVERS, Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers"))
+        Assert.Equal(0, Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "NewVersion"))
     End Sub
 
     <Fact>
