@@ -374,6 +374,7 @@ Module modApp
         gIMAGEM = New Bitmap(vSTREAM)
     End Sub
     Public Function httpBitmap(ByVal pURL As String) As Image
+        Dim myResponse As Net.WebResponse = Nothing
         Try
             Dim vBITMAP As Bitmap
 
@@ -382,7 +383,7 @@ Module modApp
             ' A 6 second timeout. Every failure, whether network or image decoding, returns
             ' Nothing, so callers must check for it.
             myRequest.Timeout = 6000
-            Dim myResponse As Net.WebResponse = myRequest.GetResponse()
+            myResponse = myRequest.GetResponse()
 
             Dim reader As Stream = myResponse.GetResponseStream()
             vBITMAP = New Bitmap(reader)
@@ -394,6 +395,8 @@ Module modApp
             Return Nothing
         Catch e As Exception
             Return Nothing
+        Finally
+            If Not myResponse Is Nothing Then myResponse.Close()
         End Try
     End Function
 
@@ -401,11 +404,11 @@ Module modApp
     ' Manipulação de URLs e Internet
     '-----------------------------------------------------------------
     Public Function httpRead(ByVal pURL As String, Optional ByVal tENCODING As String = "windows-1252") As String
+        Dim vRESPONSE As Net.WebResponse = Nothing
         Try
             Dim vURI As New Uri(pURL)
             Dim vREQUEST As Net.WebRequest = Net.WebRequest.CreateDefault(vURI)
             Dim vREADER As StreamReader
-            Dim vRESPONSE As Net.WebResponse
             ' An upper bound of 5120 gives 5121 slots, of which each read uses 5120.
             Dim vCARS(5120) As Char
             Dim vNUMBER As Integer
@@ -449,6 +452,9 @@ Module modApp
             httpRead = "ERRO:" & vERRmsg
         Catch e As Exception
             httpRead = "ERRO:" & e.Message
+        Finally
+            ' The response, and with it its connection, is closed also after a cancel or an error.
+            If Not vRESPONSE Is Nothing Then vRESPONSE.Close()
         End Try
 
     End Function

@@ -97,6 +97,17 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ACancelledDownloadGivesNothingAndFreesItsConnection()
+        Reset()
+        Dim vURL As String = "http://www.obrivel.example/grande.html"
+        Site("www.obrivel.example/grande.html", New String("a"c, 20000))
+        gCANCEL = True
+        Assert.Equal({"", ""}, {httpRead(vURL), httpRead(vURL)})
+        gCANCEL = False
+        Assert.Equal(20000, httpRead(vURL).Length)
+    End Sub
+
+    <Fact>
     Public Sub AMatchRecordGivesItsFieldsInLocalTime()
         Reset()
         Start()
