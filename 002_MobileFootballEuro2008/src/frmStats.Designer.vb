@@ -86,6 +86,7 @@ Partial Public Class frmStats
         cl8.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
         cl9.AutoHeight = False
         cl9.Bounds = New System.Drawing.Rectangle(196, 1, -1, 16)
+        cl9.CellSource.ColumnIndex = 2
         cl9.Name = "Golos"
         cl9.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
         tpl2.CellTemplates.Add(cl5)

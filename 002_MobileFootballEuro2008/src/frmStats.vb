@@ -370,6 +370,8 @@ Public Class frmStats
             Case 1
                 'Carregar estatistica dos ditos
                 Call loadStats()
+                ' Tab 1 shows no list, so there is no team to open.
+                mnuBtn1.Enabled = False
             Case 2
                 'Carregar classificacao
                 lLISTA = alsRank
@@ -422,13 +424,14 @@ Public Class frmStats
     '=================================================================================================================================
     Private Sub alsStats_RowSelect(ByVal sender As Object, ByVal e As Resco.Controls.RowEventArgs) Handles alsStats.RowSelect
         With alsStats
-            ' Header rows use template 0, so selecting them keeps mnuBtn1 disabled. sender and e
-            ' are never read, which lets pnlTabs_Select call this with Nothing.
+            ' Header rows use template 0, and the "no data" row of an empty category has no team in
+            ' column 0, so selecting them keeps mnuBtn1 disabled. sender and e are never read,
+            ' which lets pnlTabs_Select call this with Nothing.
             If .SelectedRow Is Nothing Then
                 mnuBtn1.Enabled = False
             Else
                 'Definir activação do botao
-                mnuBtn1.Enabled = .SelectedRow.TemplateIndex > 0
+                mnuBtn1.Enabled = .SelectedRow.TemplateIndex > 0 AndAlso CStr(.SelectedRow.Item(0)) <> ""
             End If
         End With
     End Sub

@@ -77,11 +77,22 @@ Public Class JobTests
     <Fact>
     Public Sub StatisticsShowEuro2008RankingAndOpenTeam()
         Reset()
+        Dim vSTATS As String = Path.Combine(AppData, "stats2008.dat")
+        File.WriteAllText(vSTATS, File.ReadAllText(vSTATS).Replace("ataque;15,,12;7,,10;9,,10|", "ataque|"))
         Start()
         Open(Of frmStats)(2, Sub(f)
                                  Assert.Equal({"Melhores marcadores", "14"}, Texts(f.alsStats, 0).Take(2))
                                  Assert.Equal("David Villa", f.alsStats.DataRows(1).StringData(1))
                                  Assert.Contains("Espanha", Texts(f.alsStats, 1))
+
+                                 ' The first scorer's goals are drawn right of x 196 in his row, under the header.
+                                 Dim vBMP As New Bitmap(f.alsStats.Width, f.alsStats.Height)
+                                 f.alsStats.DrawToBitmap(vBMP, New Rectangle(Point.Empty, vBMP.Size))
+                                 Assert.Contains(Enumerable.Range(196, vBMP.Width - 196).SelectMany(Function(x) Enumerable.Range(20, 18).Select(Function(y) vBMP.GetPixel(x, y).R)), Function(r) r < 128)
+
+                                 ' The row of a category without entries opens no team.
+                                 f.alsStats.SelectedRow = f.alsStats.DataRows.First(Function(r) r.StringData(1) = "Sem dados")
+                                 Assert.False(f.mnuBtn1.Enabled)
 
                                  Key(f, "frmStats_KeyDown", Keys.D3)
                                  Assert.Equal({"Alemanha", "Espanha", "França", "Holanda", "Itália"}, Texts(f.alsRank, 2))
