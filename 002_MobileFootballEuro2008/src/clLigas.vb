@@ -164,7 +164,7 @@ Public Class clLigas
 
         For i As Integer = 1 To 16
             Dim iBus = 0
-            For ii As Integer = 1 To tmpArrayN.Length
+            For ii As Integer = 1 To tmpArrayN.Length - 1
                 If tmpArrayS(i) > tmpArrayS(ii) Then iBus += 1
             Next ii
             tmpArrayN(iBus) = i
@@ -229,18 +229,20 @@ Public Class clLigas
 
 
         ' The previous match counts as live for two hours after kick-off: start 18:00, now 19:30,
-        ' end 20:00, so live. A result of 0 or -1 leaves the live state unchanged.
-        If tmpMIN > 0 Then
-            Dim tmpDATA As Date = JogosOrd(tmpMIN - 1).Substring(2, 16)
+        ' end 20:00, so live. With no match left to start (-1), the previous one is the last, in
+        ' the slot before JogosOrd's empty last one. A result of 0 leaves the live state unchanged.
+        Dim tmpSEG As Integer = IIf(tmpMIN < 0, JogosOrd.Length - 1, tmpMIN)
+        If tmpSEG > 0 Then
+            Dim tmpDATA As Date = JogosOrd(tmpSEG - 1).Substring(2, 16)
             Dim tmpFIM As String = formatDate(tmpDATA.AddHours(2), "yyyy/mm/dd hh:mm")
             If tmpFIM > tmpNOW Then
                 JogoEmCurso = True
-                If LiveJogoID = -1 Or LiveJogoID = tmpMIN - 1 Then
-                    LiveJogoID = tmpMIN - 1
+                If LiveJogoID = -1 Or LiveJogoID = tmpSEG - 1 Then
+                    LiveJogoID = tmpSEG - 1
                 Else
                     LiveJogoID = -1
                 End If
-                LiveJogoID = tmpMIN - 1
+                LiveJogoID = tmpSEG - 1
             Else
                 LiveJogoID = -1
             End If

@@ -238,8 +238,8 @@ Public Class clNews
 
         For iITEM = 0 To vITEMS.Length - 1
 
-            'if this is one item then process accordingly
-            If vITEMS(iITEM).StartsWith("<item>") Then
+            'if this is one item then process accordingly (line breaks between items are skipped)
+            If vITEMS(iITEM).Trim.StartsWith("<item>") Then
 
                 'obtém identificador do item
                 sNewsID = getNEWSid(vITEMS(iITEM))

@@ -129,8 +129,8 @@ Public Class frmHist
     End Function
 
     Private Function replaceTeamName(ByVal pTEXTO As String) As String
-        ' Text that begins with "#P" is returned unchanged.
-        If pTEXTO.IndexOf("#P") = 0 Then
+        ' Text without "#P" is returned unchanged.
+        If pTEXTO.IndexOf("#P") < 0 Then
             Return pTEXTO
         Else
             Dim lTEXTO As String = pTEXTO

@@ -12,6 +12,7 @@ Public Class frmOptions
     Private lTABx(3) As Integer
     Private lTABid As Integer
     Private lBRUSHcinza As New SolidBrush(Color.Gray)
+    Private lPENcinza As New Pen(Color.LightGray)
 #End Region
 
 #Region " Methods Not Form-related "
@@ -171,7 +172,7 @@ Public Class frmOptions
             ' language.
             Call Translate.Load()
 
-            Call Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "News.URL", Translate.langFeed(Me.cmbLang.SelectedIndex))
+            Call Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "News.URL", Translate.langFeed(Me.cmbLang.SelectedIndex + 1))
 
             'change league lang
             Call gLIGA.init()
@@ -286,7 +287,7 @@ Public Class frmOptions
 
 #Region " pnlTab2 events - PAINT / RESIZE "
     Private Sub pnlTab2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlTab2.Paint
-        e.Graphics.DrawLine(New Pen(Color.LightGray), 0, Me.alsTeams.Top - 1, pnlTab2.ClientRectangle.Width, alsTeams.Top - 1)
+        e.Graphics.DrawLine(lPENcinza, 0, Me.alsTeams.Top - 1, pnlTab2.ClientRectangle.Width, alsTeams.Top - 1)
     End Sub
     Private Sub pnlTab2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles pnlTab2.Resize
         Me.xLabel21.Width = pnlTab2.ClientRectangle.Width - 42

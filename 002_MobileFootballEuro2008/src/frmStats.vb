@@ -271,7 +271,7 @@ Public Class frmStats
     'Substituir o nome de uma equipa na transmissão de resultados
     '
     Private Function replaceTeamName(ByVal pTEXTO As String) As String
-        If pTEXTO.IndexOf("#P") = 0 Then Return pTEXTO
+        If pTEXTO.IndexOf("#P") < 0 Then Return pTEXTO
 
         Dim lPOSic As Integer
         Dim lNumber As Integer

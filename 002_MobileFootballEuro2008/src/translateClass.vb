@@ -279,13 +279,14 @@ Public Class translateClass
     Public Function getTeamName(ByVal pSIGLA As String) As String
 
         ' Paises holds entries of the form "#code;name". The name is taken from just after
-        ' "#code;" up to one character before the next '#'.
+        ' "#code;" up to one character before the next '#', or to the end for the last entry.
         If pSIGLA.StartsWith("#") Then
             'descobre na lista de paises
             Dim vLEN As Integer = pSIGLA.Length + 2
             Dim vINDEX As Integer = Paises.IndexOf(pSIGLA + ";")
             If vINDEX >= 0 Then
                 Dim vINDEXfim As Integer = Paises.IndexOf("#", vINDEX + vLEN)
+                If vINDEXfim < 0 Then vINDEXfim = Paises.Length + 1
                 Return Paises.Substring(vINDEX + vLEN - 1, vINDEXfim - vINDEX - vLEN)
             End If
             'caso contrario gera resposta por defeito

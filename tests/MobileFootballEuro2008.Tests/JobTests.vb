@@ -54,6 +54,10 @@ Public Class JobTests
                                 Assert.Equal(CInt(f.alsTeams.DataRows(f.alsTeams.DataRows.IndexOf(vROW) + 1)(0)) + 1, f.lEQUIPA.ID)
                                 Assert.Equal(f.lEQUIPA.ID, Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "LastTeam"))
                             End Sub)
+
+        ' The picker's order by name holds when no other names follow the sixteen teams.
+        Translate.Equipas = Translate.Equipas.Take(17).ToArray()
+        Assert.Equal({7, 5, 6}, gLIGA.sortEquipas().Take(3))
     End Sub
 
     <Fact>
@@ -105,12 +109,15 @@ Public Class JobTests
     <Fact>
     Public Sub HistoryListsTheTournaments()
         Reset()
+        File.AppendAllText(Path.Combine(AppData, "historia.dat"), "1976;#P15;4;#P07;#P08;9;#P15;2-2;Belgrado;4 #P07 nos penaltis,Svehlik,Dobias|")
         Start()
         Open(Of frmHist)(3, Sub(f)
-                                Assert.Equal(12, f.alsHist.DataRows.Count)
-                                Assert.Equal({"1960 - França", "1984 - França", "2004 - Portugal"}, Texts(f.alsHist, 0).Where(Function(t, i) i Mod 4 = 0))
+                                Assert.Equal(16, f.alsHist.DataRows.Count)
+                                Assert.Equal({"1960 - França", "1984 - França", "2004 - Portugal", "1976 - Jugoslávia"}, Texts(f.alsHist, 0).Where(Function(t, i) i Mod 4 = 0))
                                 Assert.Equal({"URSS", "2-1", "17", "Jugoslávia"}, {1, 2, 3, 4}.Select(Function(c) f.alsHist.DataRows(1).StringData(c)))
                                 Assert.Equal({"Marcadores", "Metreveli" & vbLf & "Ponedelnik", "2"}, {0, 1, 2}.Select(Function(c) f.alsHist.DataRows(3).StringData(c)))
+                                ' Team codes become names, also at the start of the text.
+                                Assert.Equal("Checoslováquia nos penaltis" & vbLf & "Svehlik" & vbLf & "Dobias", f.alsHist.DataRows(15).StringData(1))
                             End Sub)
     End Sub
 
@@ -130,6 +137,7 @@ Public Class JobTests
                                End Sub)
         Assert.Equal({2, 2, 3, 1}, {"Lang", "Diff", "MyTeam", "MapKeyb"}.Select(Function(n) Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, n)))
         Assert.Equal("E", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "Key1"))
+        Assert.EndsWith("news_en.xml", Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "News.URL"))
         Assert.Equal("Open", gfMENU.mnuBtn1.Text)
         Assert.Equal("Synchronise", gfMENU.alsMenu.DataRows(5).StringData(0))
         Assert.Contains("Next match of Portugal", Texts(gfMENU.alsResm, 0))

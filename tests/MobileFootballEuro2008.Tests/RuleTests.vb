@@ -38,6 +38,8 @@ Public Class RuleTests
         Assert.Equal("frmExit", t.labels(0))
         Assert.Equal("em Basileia no St. Jakob-Park", t.getLocalDesc(0))
         Assert.Equal({"Geórgia", "#XYZ", "Portugal"}, {t.getTeamName("#GEO"), t.getTeamName("#XYZ"), t.getTeamName("3")})
+        t.Paises = "Paises;#GEO;Geórgia;#WAL;País de Gales"
+        Assert.Equal("País de Gales", t.getTeamName("#WAL"))
         Assert.Equal({"Finalista", "Fase de grupos", "Grupo B (Fase final)", "Grupo C (Qualificação)", ""}, _
                      {"2", "fg", "gB", "C", "zz"}.Select(Function(s) t.getHistLabel(s)))
 
@@ -55,8 +57,8 @@ Public Class RuleTests
         Dim vFEED As String = "www.obrivel.example/backoffice/files/wm/news_pt.xml"
         Assert.True(News.readFEED())
         Assert.Equal({"101", "100"}, News.News.Take(2).Select(Function(n) n.Split("§"c)(4)))
-        Site(vFEED, "<rss><channel><item><title>Nova</title><link>x?newsid=102.html?a</link><description>&lt;b&gt;Texto&lt;/b&gt;</description></item>" _
-                  & "<item><title>Repetida</title><link>x?newsid=101.html?a</link></item></channel></rss>")
+        Site(vFEED, "<rss><channel><item><title>Repetida</title><link>x?newsid=101.html?a</link></item>" & vbLf _
+                  & "  <item><title>Nova</title><link>x?newsid=102.html?a</link><description>&lt;b&gt;Texto&lt;/b&gt;</description></item></channel></rss>")
         Assert.True(News.readFEED())
         Assert.Equal({"Nova", "", "Texto", "x?newsid=102.html?a", "102", "#NEW", ""}, News.News(0).Split("§"c))
         Assert.Equal({"101", "100"}, News.News.Skip(1).Take(2).Select(Function(n) n.Split("§"c)(4)))
@@ -89,6 +91,11 @@ Public Class RuleTests
         gLIGA.main()
         Assert.Equal(1, gLIGA.getNextJogo())
         Assert.Equal({False, -1}, {gLIGA.JogoEmCurso, gLIGA.LiveJogoID})
+        ' So is the last match, when no match is left to start.
+        Matches(-30, -1)
+        gLIGA.main()
+        Assert.Equal(-1, gLIGA.getNextJogo())
+        Assert.Equal({True, 1}, {gLIGA.JogoEmCurso, gLIGA.LiveJogoID})
 
         ' A team's next match: the first not started where it plays.
         Matches(-40, 20, 44)
