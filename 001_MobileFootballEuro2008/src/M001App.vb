@@ -74,15 +74,19 @@ Public Function fileReadEx(ByVal pFILEname As String, Optional ByVal pSEPARADOR 
     Return (tCONTEUDO.Split(CChar(pSEPARADOR)))
 End Function
 Public Sub fileWriteString(ByVal pFILEname As String, ByRef tCONTEUDO As String)
+    ' The file is closed also when the write fails.
+    Dim tFILE As Stream = Nothing
     Try
         File.Delete(pFILEname)
-        Dim tFILE As Stream = File.Open(pFILEname, FileMode.Create, FileAccess.Write)
+        tFILE = File.Open(pFILEname, FileMode.Create, FileAccess.Write)
         Dim tSTREAM As New StreamWriter(tFILE)
         tSTREAM.Write(tCONTEUDO)
         tSTREAM.Flush()
         tSTREAM.Close()
         tFILE.Close()
     Catch e As Exception
+    Finally
+        If Not tFILE Is Nothing Then tFILE.Close()
     End Try
 End Sub
 ''' <summary>

@@ -126,7 +126,7 @@ Module M002Html
 
         Else
             Dim vIDX = vHTML.IndexOf("<IMG src='")
-            If vIDX > 0 Then
+            If vIDX >= 0 Then
                 ' Only the exact, case-sensitive text "<IMG src='" is rewritten, pointing each
                 ' match at the help folder.
                 vHTML = vHTML.Replace("<IMG src='", "<IMG src='file:" & modApp.getAppPath() & "\help\")

@@ -78,7 +78,7 @@ Public Class clJogo
             Case "1"
                 GrupoEx = Translate.cFinal
             Case Else
-                GrupoEx = "ERRO:|" & TMPinfo(7) & "|"
+                GrupoEx = "ERRO:|" & TMPinfo(9) & "|"
         End Select
 
         IDlocal = CInt("0" & TMPinfo(2))

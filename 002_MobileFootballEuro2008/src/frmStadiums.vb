@@ -21,6 +21,7 @@ Public Class frmStadiums
     Private lBUTTONdown As Boolean = False
 
     Private lLABELS() As String
+    Private lBRUSHazul As New SolidBrush(Color.FromArgb(154, 181, 219))
     Private lLABELtop As String
     Private lLABELsub As String
 
@@ -508,9 +509,8 @@ Public Class frmStadiums
     End Sub
     Private Sub estadiosMove(ByVal pNEXT As Boolean)
 
-        ' Column 0 is the id plus 1, so this gives the 0-based id, which is also used as a row
-        ' index.
-        Dim lID As Integer = CInt(alsEstadios.SelectedRow(0) - 1)
+        ' The selected row's position; blank cities leave no row, so it can differ from the id.
+        Dim lID As Integer = alsEstadios.ActiveRowIndex
 
         If pNEXT Then
             ' Movement stops at the first and last rows and does not wrap.
@@ -544,8 +544,7 @@ Public Class frmStadiums
 
         ' Below the 147-pixel-high image, the rest of the panel is filled with a flat colour.
         If pnlEstadios.ClientRectangle.Height > 147 Then
-            e.Graphics.FillRectangle(New SolidBrush _
-                                    (Color.FromArgb(154, 181, 219)), 0, 147, 120, pnlEstadios.ClientRectangle.Height - 146)
+            e.Graphics.FillRectangle(lBRUSHazul, 0, 147, 120, pnlEstadios.ClientRectangle.Height - 146)
         End If
     End Sub
 

@@ -298,10 +298,11 @@ Module modApp
     Public Sub fileWriteString(ByVal pFILEname As String, ByRef tCONTEUDO As String)
 
         ' Every failure is swallowed. If the delete succeeds and the open fails, no file is left
-        ' and nothing is reported.
+        ' and nothing is reported. The file is closed also when the write fails.
+        Dim vFILE As FileStream = Nothing
         Try
             File.Delete(pFILEname)
-            Dim vFILE As FileStream = File.Open(pFILEname, FileMode.Create, FileAccess.Write)
+            vFILE = File.Open(pFILEname, FileMode.Create, FileAccess.Write)
             Dim vSW As New StreamWriter(vFILE)
 
             vSW.Write(tCONTEUDO)
@@ -309,6 +310,8 @@ Module modApp
             vSW.Close()
             vFILE.Close()
         Catch e As Exception
+        Finally
+            If Not vFILE Is Nothing Then vFILE.Close()
         End Try
 
     End Sub
