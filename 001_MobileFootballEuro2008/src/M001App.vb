@@ -103,19 +103,16 @@ Public Function stringClearLFCR(ByRef pSTRING As String) As String
     pSTRING = pSTRING.Trim()
 End Function
 Public Function getAppPath() As String
-    Dim tAPPpath As String = Trim(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location))
-    Return tAPPpath
+    Return Trim(System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location))
 End Function
 
 Public Function getImgPath() As String
-    Dim tIMAGEpath As String = getAppPath()
-    Return tIMAGEpath
+    Return getAppPath()
 End Function
 Public Function imageLoadFile(ByVal pFILEname As String) As Image
     On Error Resume Next
     Dim tFILEimage As String = getImgPath() & "\" & pFILEname
-    Dim tNEWimage As Image = New Bitmap(File.OpenRead(tFILEimage))
-    Return (tNEWimage)
+    Return New Bitmap(File.OpenRead(tFILEimage))
 End Function
 Public Sub imageLoadResource()
     gIMAGEM = New Bitmap(Assembly.GetExecutingAssembly.GetManifestResourceStream("MobileFootballEuro2008.MobileFootball.dat"))

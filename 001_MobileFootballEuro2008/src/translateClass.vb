@@ -107,7 +107,6 @@ Public Class Registry
 
     Public Shared Sub SetInt(ByVal rootKey As RootKey, _
                                 ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pVALUE As Integer)
-        Dim myInt As Integer = 0
         Try
             Dim value As Byte() = BitConverter.GetBytes(pVALUE)
             SetValue(rootKey, pKEYfolder, pKEYname, REG_DWORD, value)
@@ -120,7 +119,6 @@ Public Class Registry
 
     Public Shared Sub SetString(ByVal rootKey As RootKey, _
                             ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pVALUE As String)
-        Dim myInt As Integer = 0
         Try
             ' No terminating null is added, so the stored byte count is twice the character count.
             ' Example: "pt" gives 4 bytes.

@@ -73,18 +73,16 @@ Module M002Html
 
     Public Sub HTMLinit(ByVal pFORM As Form, ByVal pX As Integer, ByVal pY As Integer)
         Dim vHWND As IntPtr
-        Dim vHTMLctrl As Integer
 
         ' The parent is found by window title, so the form's Text must be set and unique among
         ' top-level windows when this runs.
         vHWND = winAPI.FindWindow(Nothing, pFORM.Text)
         ' The control fills the client area to the right of pX and below pY. Its handle is kept in
         ' ghHTMLctrl.
-        vHTMLctrl = HTMLcreateControl(vHWND, pX, pY, pFORM.ClientRectangle.Width - pX, pFORM.ClientRectangle.Height - pY)
+        HTMLcreateControl(vHWND, pX, pY, pFORM.ClientRectangle.Width - pX, pFORM.ClientRectangle.Height - pY)
     End Sub
 
     Public Function HTMLcreateControl(ByVal phWNDparent As IntPtr, ByVal pLEFT As Integer, ByVal pTOP As Integer, ByVal pWIDTH As Integer, ByVal pHEIGHT As Integer) As Integer
-        Dim vHTMLstatus As Integer
         Dim vHINST As Integer = 0
         Dim vHTMLstyle As Integer = (WS_CHILD Or WS_VISIBLE Or WS_CLIPSIBLINGS)
         Const lpClass As String = "DISPLAYCLASS"
@@ -104,7 +102,7 @@ Module M002Html
         PostMessage(ghHTMLctrl, DTM_ENABLESHRINK, 0, -1)
 
         'Get the "Child Window" handle - used for scrolling
-        vHTMLstatus = GetWindow(ghHTMLctrl, GW_CHILD)
+        GetWindow(ghHTMLctrl, GW_CHILD)
 
         ' An lParam of -1 is non-zero, so both flags mean enable. They are posted, so they take
         ' effect asynchronously.
@@ -138,15 +136,13 @@ Module M002Html
 
     End Function
     Public Sub HTMLsetText(ByVal pTEXT As String, ByVal pCLEARtype As Boolean)
-        Dim vSTATUS As Integer
-
         ' Sent synchronously in this order: clear the old content, set the options, add the new
         ' HTML, then send DTM_ENDOFSOURCE to mark the document complete.
-        vSTATUS = SendMessageString(ghHTMLctrl, WM_SETTEXT, 0, "")
-        If pCLEARtype Then vSTATUS = SendMessageLong(ghHTMLctrl, DTM_ENABLECLEARTYPE, 0, -1)
-        vSTATUS = SendMessageLong(ghHTMLctrl, DTM_ENABLESCRIPTING, 0, -1)
-        vSTATUS = SendMessageString(ghHTMLctrl, DTM_ADDTEXTW, 0, pTEXT)
-        vSTATUS = SendMessageLong(ghHTMLctrl, DTM_ENDOFSOURCE, 0, 0)
+        SendMessageString(ghHTMLctrl, WM_SETTEXT, 0, "")
+        If pCLEARtype Then SendMessageLong(ghHTMLctrl, DTM_ENABLECLEARTYPE, 0, -1)
+        SendMessageLong(ghHTMLctrl, DTM_ENABLESCRIPTING, 0, -1)
+        SendMessageString(ghHTMLctrl, DTM_ADDTEXTW, 0, pTEXT)
+        SendMessageLong(ghHTMLctrl, DTM_ENDOFSOURCE, 0, 0)
 
     End Sub
 

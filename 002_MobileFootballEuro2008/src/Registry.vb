@@ -138,18 +138,16 @@ Public Class Registry
     Public Shared Function GetInt(ByVal rootKey As RootKey, ByVal pKEYfolder As String, ByVal pKEYname As String, Optional ByVal pDEFAULT As Integer = Nothing) As Integer
         '********************************************************************************************************************
         Dim ret As Byte()
-        Dim sVALUE As Integer = Nothing
 
         Try
-            ret = GetValue(rootKey, CStr(pKEYfolder), CStr(pKEYname))
+            ret = GetValue(rootKey, pKEYfolder, pKEYname)
             If ret Is Nothing Then
                 ' A missing key or a zero-length value returns pDEFAULT, which is 0 when omitted.
                 Return pDEFAULT
             End If
             ' Reads 4 bytes from offset 0. Shorter data throws, and the empty Catch then reaches
             ' End Function, which returns 0 rather than pDEFAULT.
-            sVALUE = BitConverter.ToInt32(ret, Nothing)
-            Return sVALUE
+            Return BitConverter.ToInt32(ret, Nothing)
         Catch
         End Try
     End Function
@@ -215,24 +213,20 @@ Public Class Registry
     End Sub
     'Write value to registry
     Public Shared Sub SetInt(ByVal rootKey As RootKey, ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pVALUE As Integer)
-        Dim ret As Integer = Nothing
-
         Try
             ' Gives 4 bytes, the REG_DWORD size that GetInt reads back.
             Dim tbyte As Byte() = BitConverter.GetBytes(pVALUE)
-            SetValue(rootKey, CStr(pKEYfolder), CStr(pKEYname), REG_DWORD, tbyte)
+            SetValue(rootKey, pKEYfolder, pKEYname, REG_DWORD, tbyte)
         Catch
         End Try
     End Sub
 
     'Write value to registry
     Public Shared Sub SetString(ByVal rootKey As RootKey, ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pVALUE As String)
-        Dim ret As Integer = Nothing
-
         Try
             ' UTF-16 bytes, two per character, with no trailing NUL.
             Dim tbyte As Byte() = Encoding.Unicode.GetBytes(pVALUE)
-            SetValue(rootKey, CStr(pKEYfolder), CStr(pKEYname), REG_SZ, tbyte)
+            SetValue(rootKey, pKEYfolder, pKEYname, REG_SZ, tbyte)
         Catch
         End Try
     End Sub

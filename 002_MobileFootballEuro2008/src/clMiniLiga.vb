@@ -56,14 +56,12 @@ Public Class clMiniLiga
     End Sub
     Public Sub loadHallOfFame()
         If HallOfFame Is Nothing Then
-            Dim m() As String = fileReadEx(gAPPdata & "halloffame.dat", "|")
-            HallOfFame = m
+            HallOfFame = fileReadEx(gAPPdata & "halloffame.dat", "|")
         End If
     End Sub
     Public Sub loadListaApostas()
         If ListaApostas Is Nothing Then
-            Dim m() As String = fileReadEx(gAPPdata & "ListaApostas.dat", "|")
-            ListaApostas = m
+            ListaApostas = fileReadEx(gAPPdata & "ListaApostas.dat", "|")
         End If
     End Sub
 

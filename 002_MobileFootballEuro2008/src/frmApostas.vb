@@ -147,7 +147,7 @@ Public Class frmApostas
             With .DataRows
                 .Add( _
                      New Resco.Controls.Row(1, 1, _
-                        New String() {modApp.gJOGO.Equipa1, modApp.gMINIliga.Golos(iINDEX * 2), modApp.gMINIliga.Golos(iINDEX * 2 + 1), modApp.gJOGO.Equipa2, modApp.gJOGO.Dia & " ", modApp.gJOGO.Hora, "", CInt(modApp.gJOGO.Bandeira1), CInt(modApp.gJOGO.Bandeira2), modApp.gJOGO.Marcadores1, modApp.gJOGO.Marcadores2}) _
+                        New String() {modApp.gJOGO.Equipa1, modApp.gMINIliga.Golos(iINDEX * 2), modApp.gMINIliga.Golos(iINDEX * 2 + 1), modApp.gJOGO.Equipa2, modApp.gJOGO.Dia & " ", modApp.gJOGO.Hora, "", modApp.gJOGO.Bandeira1, modApp.gJOGO.Bandeira2, modApp.gJOGO.Marcadores1, modApp.gJOGO.Marcadores2}) _
                    )
 
             End With
@@ -159,7 +159,7 @@ Public Class frmApostas
                 With .DataRows
                     .Add( _
                             New Resco.Controls.Row(0, 0, _
-                                New String() {modApp.gJOGO.Equipa1, modApp.gMINIliga.Golos(iINDEX * 2 + 2), modApp.gMINIliga.Golos(iINDEX * 2 + 3), modApp.gJOGO.Equipa2, modApp.gJOGO.Dia & " ", modApp.gJOGO.Hora, "", CInt(modApp.gJOGO.Bandeira1), CInt(modApp.gJOGO.Bandeira2), modApp.gJOGO.Marcadores1, modApp.gJOGO.Marcadores2}) _
+                                New String() {modApp.gJOGO.Equipa1, modApp.gMINIliga.Golos(iINDEX * 2 + 2), modApp.gMINIliga.Golos(iINDEX * 2 + 3), modApp.gJOGO.Equipa2, modApp.gJOGO.Dia & " ", modApp.gJOGO.Hora, "", modApp.gJOGO.Bandeira1, modApp.gJOGO.Bandeira2, modApp.gJOGO.Marcadores1, modApp.gJOGO.Marcadores2}) _
                    )
                 End With
 
@@ -684,16 +684,12 @@ Public Class frmApostas
     End Sub
 
     Private Function checkUser() As Boolean
-        Dim sUSER, sPASS As String
         Dim iID As Integer
 
 
         Me.lblError.Visible = False
 
         Call modApp.waitEvents()
-
-        sUSER = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.USER", Me.txtNome.Text)
-        sPASS = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS", Me.txtPass.Text)
 
         iID = modApp.gMINIliga.checkUser(Me.txtNome.Text, Me.txtPass.Text)
 

@@ -157,7 +157,6 @@ Public Class frmOptions
         End If
 
         ' Inverse of optionsLoad: index 14 gives +2 hours.
-        Dim lDIFF As Integer = Me.cmbFuso.SelectedIndex - 12
         gCNFdiff = Me.cmbFuso.SelectedIndex - 12
 
         Call appSaveCnf()

@@ -283,7 +283,7 @@ Public Class frmStadiums
 
             For ip = 1 To 4
                 ' Captions come from labels 4 to 7. Labels 1 to 3 are menu texts.
-                lSTRING = New String() {lLABELS(ip + 3), CStr(lINFO(ip))}
+                lSTRING = New String() {lLABELS(ip + 3), lINFO(ip)}
                 lROW = New Resco.Controls.Row(2, lTEMPLATEsel + 2, lSTRING)
 
                 .DataRows.Add(lROW)
@@ -479,8 +479,8 @@ Public Class frmStadiums
     End Sub
 
     Private Sub pnlTabs_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pnlTabs.Paint
-        e.Graphics.DrawString(lLABELtop, gFONTmenu, gBRUSHwhite, CType(5, Single), 3)
-        e.Graphics.DrawString(lLABELsub, gFONTsmall, gBRUSHwhite, CType(5, Single), 20)
+        e.Graphics.DrawString(lLABELtop, gFONTmenu, gBRUSHwhite, 5, 3)
+        e.Graphics.DrawString(lLABELsub, gFONTsmall, gBRUSHwhite, 5, 20)
     End Sub
     Private Sub pnlTabs_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlTabs.MouseUp
         openEstadios()

@@ -260,8 +260,6 @@ Public Class frmSync
         gUPDTjogos = lstSync.DataRows(1).Item(0).ToString = "1"
         Dim gUPDTaposta As Boolean = lstSync.DataRows(2).Item(0).ToString = "1"
 
-        Dim pVERSION As String = ""
-
         lFILES = ""
         syncLocation()
 
@@ -387,7 +385,6 @@ Public Class frmSync
         'init
         On Error Resume Next
         Dim i As Integer
-        Dim pCHILLOUTmode As Boolean
         syncUpdate(4)
 
         Dim pURL As String = "http://www.sync-server.example/backoffice/files/wm/versoes.html"
@@ -415,7 +412,6 @@ Public Class frmSync
         pNEWfiles = lVERSOESsite(0) & ";"
 
         'Processa Tudo
-        pCHILLOUTmode = False
         Dim pREADlang As Boolean = False
         Dim pCOUNTfiles As Integer = 0
 

@@ -81,7 +81,7 @@ Public Class frmTeam
             lTEMPLATEjogosSEL = mAdvancedList.alsCreateSelTemplates(alsJogos)
 
             ' Cells 4 to 6 of Futuro are Data, Hora and Local.
-            .Templates.Item("FuturoSel").CellTemplates(4).BackColor = Color.FromArgb(CType(CType(207, Byte), Integer), CType(CType(43, Byte), Integer), CType(CType(55, Byte), Integer))
+            .Templates.Item("FuturoSel").CellTemplates(4).BackColor = Color.FromArgb(207, 43, 55)
             .Templates.Item("FuturoSel").CellTemplates(4).ForeColor = Color.White
             .Templates.Item("FuturoSel").CellTemplates(5).ForeColor = Color.White
             .Templates.Item("FuturoSel").CellTemplates(6).ForeColor = Color.White
@@ -457,12 +457,10 @@ Public Class frmTeam
         Dim HISTano As Integer
         Dim HISTtexto As String
         Dim HISTcomp As String = ";;;;;;;;;;;;;;;;;;"
-        Dim EQUIPAhist As String
 
         setWAITmode(True)
 
-        EQUIPAhist = HISTcomp
-        HISTdados = EQUIPAhist.Split(";")
+        HISTdados = HISTcomp.Split(";")
 
         With alsStats
             .SuspendRedraw()

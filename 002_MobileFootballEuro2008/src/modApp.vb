@@ -366,9 +366,7 @@ Module modApp
     Public Function imageLoadFile(ByVal pFILEname As String) As Image
         Dim vFILEname As String = getImgPath() & "\" & pFILEname
         ' Throws if the file is missing or is not a readable image.
-        Dim vSALVA As New Bitmap(File.OpenRead(vFILEname))
-
-        imageLoadFile = vSALVA
+        Return New Bitmap(File.OpenRead(vFILEname))
     End Function
     Public Sub imageLoadResource()
         ' This fixed resource name must match the assembly's embedded resource. It runs first in

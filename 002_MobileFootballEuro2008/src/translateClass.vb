@@ -255,7 +255,6 @@ Public Class translateClass
 
 
     Public Function getFase(ByVal pSIGLA As String) As String
-        Dim sRET As String
         Select Case pSIGLA.ToLower
             Case "f1"
                 Return cFase1
@@ -273,7 +272,7 @@ Public Class translateClass
                 Return cGanhou
         End Select
         ' Codes not listed above return Nothing.
-        Return sRET
+        Return Nothing
     End Function
 
     Public Function getTeamName(ByVal pSIGLA As String) As String

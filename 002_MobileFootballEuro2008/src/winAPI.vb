@@ -92,7 +92,7 @@ Module winAPI
 
         '? lParam: The number of tab stops that are contained in the array. If this parameter is zero, (TabStops contains one element) tabs are set at the default distances of 32 dialog template units.
 
-        Dim tmp As Integer = SendMessageLB(hwnd, LB_SETTABSTOPS, lCOUNT, lTabs2(0))
+        SendMessageLB(hwnd, LB_SETTABSTOPS, lCOUNT, lTabs2(0))
     End Sub
 
     ''' <summary>
@@ -100,16 +100,15 @@ Module winAPI
     ''' dropped.
     ''' </summary>
     Sub SendMessage(ByVal hWND As Integer, ByVal MSG As Integer, ByVal wParam As Integer, ByRef lParam As Integer)
-        Dim lngVD As Integer = SendMessageINT(hWND, MSG, wParam, lParam)
+        SendMessageINT(hWND, MSG, wParam, lParam)
     End Sub
 
     ''' <summary>
     ''' Failure is not reported; the return value is discarded.
     ''' </summary>
     Sub StartEXE(ByVal pEXE As String, ByVal pLINE As String)
-        Dim ret As Integer
         Dim si(128) As Byte
-        ret = CreateProcess(pEXE, pLINE, System.IntPtr.Zero, System.IntPtr.Zero, 0, 0, System.IntPtr.Zero, System.IntPtr.Zero, si, System.IntPtr.Zero)
+        CreateProcess(pEXE, pLINE, System.IntPtr.Zero, System.IntPtr.Zero, 0, 0, System.IntPtr.Zero, System.IntPtr.Zero, si, System.IntPtr.Zero)
     End Sub
 
 #Region "DEVICE INFO"
@@ -130,7 +129,6 @@ Module winAPI
     ''' and exceptions are rethrown wrapped.
     ''' </summary>
     Public Function Device_OemInfo(ByVal pPARAM As Integer) As String
-        Dim sRESULT As String = Nothing
         Dim oemInfo(128) As Byte
         Dim bufLen As Integer = oemInfo.Length
         BitConverter.GetBytes(bufLen).CopyTo(oemInfo, 0)
@@ -142,19 +140,17 @@ Module winAPI
             Throw New Exception(ex.ToString())
         End Try
         If bOK Then
-            Dim sINFO As String = Encoding.Unicode.GetString(oemInfo, 0, bufLen)
-            Return sINFO.ToString()
+            Return Encoding.Unicode.GetString(oemInfo, 0, bufLen)
         End If
-        Return sRESULT
+        Return Nothing
     End Function
 
     Public Function getPlatform() As String
         Dim sb As New StringBuilder(200)
         SystemParametersInfo(SPI_GETPLATFORMTYPE, 200, sb, 0)
 
-        Dim platform As String = sb.ToString().ToUpper()
         'Type = TYPE_SMARTPHONE-Qtek 9000
-        Return platform
+        Return sb.ToString().ToUpper()
     End Function
 
 #End Region
