@@ -67,23 +67,23 @@ Public Class Registry
     Shared Sub SetValue(ByVal pKEYroot As RootKey, _
                                                   ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pKEYtype As Integer, ByVal pKEYvalue() As Byte)
         Dim ret As Integer = 0
-        Dim ressource As Integer = 0
+        Dim KeyHnd As Integer = 0
 
         Dim Datasize As Integer
 
-        Dim d As Integer = 0
+        Dim disposition As Integer = 0
 
         Try
             ' This creates the key if it does not exist and otherwise opens it.
-            ret = RegCreateKeyEx(pKEYroot, pKEYfolder, 0, "", 0, 0, 0, ressource, d)
+            ret = RegCreateKeyEx(pKEYroot, pKEYfolder, 0, "", 0, 0, 0, KeyHnd, disposition)
             If ret = 0 Then
                 ' A Nothing value throws here, and SetInt and SetString swallow it.
                 Datasize = pKEYvalue.Length
-                ret = RegSetValueEx(ressource, pKEYname, 0, pKEYtype, pKEYvalue, Datasize)
+                ret = RegSetValueEx(KeyHnd, pKEYname, 0, pKEYtype, pKEYvalue, Datasize)
             End If
         Finally
-            If ressource <> 0 Then
-                RegCloseKey(ressource)
+            If KeyHnd <> 0 Then
+                RegCloseKey(KeyHnd)
             End If
         End Try
     End Sub
@@ -244,7 +244,7 @@ Public Class translateClass
         Dim iCount As Integer = 0
         Dim thisLang() As String = langs.Split("|")
         Dim eachLang() As String
-        Dim bla As String
+        Dim langRecord As String
 
         ' The arrays are sized to all split parts, but empty parts in the middle are skipped. So
         ' langCount can be smaller than the array length.
@@ -253,11 +253,11 @@ Public Class translateClass
         ReDim Me.langLBLs(thisLang.Length - 1)
 
         iCount = 0
-        For Each bla In thisLang
-            If Not bla = "" Then
+        For Each langRecord In thisLang
+            If Not langRecord = "" Then
                 ' Each entry needs at least four ';'-separated fields, or reading field 3 throws.
                 ' Field 2 is not read.
-                eachLang = bla.Split(";")
+                eachLang = langRecord.Split(";")
                 Me.langDesc(iCount) = eachLang(0)
                 Me.langFile(iCount) = eachLang(1)
                 Me.langLBLs(iCount) = eachLang(3)
@@ -325,9 +325,9 @@ Public Class translateClass
 
     Public Sub Translate(ByVal pFORMname As String)
         Dim count As Integer = 0
-        Dim testar As String
-        For Each testar In formNames
-            If pFORMname = testar Then
+        Dim formName As String
+        For Each formName In formNames
+            If pFORMname = formName Then
                 Exit For
             End If
             count += 1

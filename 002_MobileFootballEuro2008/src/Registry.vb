@@ -192,11 +192,11 @@ Public Class Registry
     Public Shared Sub SetValue(ByVal pKEYroot As RootKey, ByVal pKEYfolder As String, ByVal pKEYname As String, ByVal pKEYtype As Integer, ByVal pKEYvalue() As Byte)
         Dim ret As Integer = Nothing
         Dim hKey As Integer = Nothing
-        Dim RegType As Integer = Nothing
+        Dim Disposition As Integer = Nothing
 
         Try
             'open registry key 
-            ret = RegCreateKeyEx(pKEYroot, pKEYfolder, Nothing, "", Nothing, Nothing, Nothing, hKey, RegType)
+            ret = RegCreateKeyEx(pKEYroot, pKEYfolder, Nothing, "", Nothing, Nothing, Nothing, hKey, Disposition)
             If ret <> Nothing Then
                 Return
             End If

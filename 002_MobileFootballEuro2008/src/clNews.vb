@@ -148,30 +148,30 @@ Public Class clNews
     End Function
 
     Public Sub clearTAGS(ByRef pITEM As String)
-        Dim iVAR1 As Integer = 0
-        Dim iVAR2 As Integer = 0
+        Dim iINI As Integer = 0
+        Dim iFIM As Integer = 0
 
         Dim sVar As String
         sVar = pITEM.Replace(">;", ">")
 
         'clear all tags enclosed < >
         Do
-            iVAR1 = sVar.IndexOf("<")
-            If iVAR1 < 0 Then Exit Do
-            iVAR2 = sVar.IndexOf(">", iVAR1)
+            iINI = sVar.IndexOf("<")
+            If iINI < 0 Then Exit Do
+            iFIM = sVar.IndexOf(">", iINI)
             ' An unclosed '<' removes everything from it to the end.
-            If iVAR2 < 0 Then
+            If iFIM < 0 Then
                 sVar &= ">"
-                iVAR2 = sVar.Length - 1
+                iFIM = sVar.Length - 1
             End If
-            If iVAR1 > 0 Then
-                If iVAR2 < sVar.Length - 1 Then
-                    sVar = sVar.Substring(0, iVAR1) & sVar.Substring(iVAR2 + 1)
+            If iINI > 0 Then
+                If iFIM < sVar.Length - 1 Then
+                    sVar = sVar.Substring(0, iINI) & sVar.Substring(iFIM + 1)
                 Else
-                    sVar = sVar.Substring(0, iVAR1)
+                    sVar = sVar.Substring(0, iINI)
                 End If
             Else
-                sVar = sVar.Substring(iVAR2 + 1)
+                sVar = sVar.Substring(iFIM + 1)
             End If
         Loop
         pITEM = sVar

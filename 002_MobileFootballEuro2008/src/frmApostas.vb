@@ -319,7 +319,7 @@ Public Class frmApostas
 
     End Sub
 
-    Private Sub frmAposta_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, alsLista.KeyDown, alsHall.KeyDown
+    Private Sub frmApostas_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown, alsLista.KeyDown, alsHall.KeyDown
         Select Case e.KeyCode
             Case Keys.Up
                 If lLISTA Is Nothing Then Exit Sub
@@ -380,12 +380,12 @@ Public Class frmApostas
 
     End Sub
 
-    Private Sub frmAposta_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    Private Sub frmApostas_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         e.Graphics.DrawImage(modApp.gIMAGEM, New Rectangle(Me.ClientRectangle.Width - 59, 0, 59, 60), 165, 119, 59, 60, GraphicsUnit.Pixel, modApp.gIMAGEMattr)
 
     End Sub
 
-    Private Sub frmAposta_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmApostas_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Me.pnlTabs.Bounds = New Rectangle(0, 0, Me.ClientRectangle.Width, 46)
 
         If modApp.gSMARTPHONE Then
@@ -725,7 +725,7 @@ Public Class frmApostas
 
             Case Else
                 ' Keys not used for moving between cells go to the form's list and tab handling.
-                Call frmAposta_KeyDown(sender, e)
+                Call frmApostas_KeyDown(sender, e)
                 Exit Sub
 
         End Select

@@ -333,7 +333,7 @@ Public Class frmStadiums
             '---- processar s jogos -----------------------------------
             Dim lATUAL As String = ""
             ' Starts at 0, so no spacer row is added before the first match.
-            Dim lTEMPLATEAULT As Integer
+            Dim lTEMPLATEult As Integer
 
             '--------------------------------------------------------------------
             Dim lORDER As String = ""
@@ -376,7 +376,7 @@ Public Class frmStadiums
                     ' The row template is gJOGO.Template + 4: 1 gives Futuro (5), 2 Passado (6), 3
                     ' Vitoria (7), 4 Derrota (8). A gold spacer row goes between a played match
                     ' and a following upcoming one.
-                    If gJOGO.Template = 1 And lTEMPLATEAULT > 1 Then
+                    If gJOGO.Template = 1 And lTEMPLATEult > 1 Then
                         lROW = New Resco.Controls.Row(4, lTEMPLATEsel + 4, New String() {""})
                         .DataRows.Add(lROW)
                     End If
@@ -393,7 +393,7 @@ Public Class frmStadiums
                     .DataRows.Add(lROW)
 
                     '-- setar o template ultimo
-                    lTEMPLATEAULT = gJOGO.Template
+                    lTEMPLATEult = gJOGO.Template
                 End If
             Next
 
@@ -532,8 +532,8 @@ Public Class frmStadiums
         setWAITmode(True)
 
         '-> ir ao estadio escolhido
-        Dim lESTADIOid As Integer = CInt(alsEstadios.DataRows(lID).Item(0) - 1)
-        loadEstadio(lESTADIOid)
+        Dim lESTADIOidNEW As Integer = CInt(alsEstadios.DataRows(lID).Item(0) - 1)
+        loadEstadio(lESTADIOidNEW)
 
         setWAITmode(False)
     End Sub

@@ -92,21 +92,21 @@ Public Class frmStats
     '=================================================================================================================================
     Public Sub loadTrans()
         'Traducao
-        translate.Translate("frmStats")
-        Me.Text = translate.appName
+        Translate.Translate("frmStats")
+        Me.Text = Translate.appName
         '--------------------------------------------
         'Array com os labels
-        lLABELS = translate.labels
+        lLABELS = Translate.labels
         '### TABS
-        lTABS(0) = translate.labels(2)
-        lTABS(1) = translate.labels(3)
-        lTABS(2) = translate.labels(4)
+        lTABS(0) = Translate.labels(2)
+        lTABS(1) = Translate.labels(3)
+        lTABS(2) = Translate.labels(4)
         '### MENUS
-        mnuBtn1.Text = translate.labels(5)
-        mnuBtn2.Text = translate.labels(6)
+        mnuBtn1.Text = Translate.labels(5)
+        mnuBtn2.Text = Translate.labels(6)
         'Traducao
-        translate.Translate("frmStatsLbls")
-        lLBLstats = translate.labels
+        Translate.Translate("frmStatsLbls")
+        lLBLstats = Translate.labels
     End Sub
     '
     'Carrega estatistica do campeonato 2008
@@ -143,18 +143,17 @@ Public Class frmStats
                 Dim lTEMPid As Integer
                 '   Adicionar cabeçalho das estatisticas
                 .DataRows.Add(New Row(0, lTEMPLATEsel, New String() {lLABELS(8 + lIdx1)}))
-                ' This local array hides the form field lLISTA inside the loop. Element 0 of the
-                ' split is skipped by the loop below.
-                Dim lLISTA() As String = gLIGA.Stats2008(lIdx1).Split(";"c)
+                ' Element 0 of the split is skipped by the loop below.
+                Dim lENTRADAS() As String = gLIGA.Stats2008(lIdx1).Split(";"c)
                 '   Preencher Golos marcados e sofridos
                 lIdx2 = 1
-                For lIdx3 As Integer = 1 To lLISTA.Length - 1
-                    If lLISTA(lIdx3) <> "" Then
+                For lIdx3 As Integer = 1 To lENTRADAS.Length - 1
+                    If lENTRADAS(lIdx3) <> "" Then
                         ' Appending two empty fields guarantees at least three parts after the
                         ' split, so lLINHA(1) and lLINHA(2) exist even for a bare team number: "5"
                         ' becomes {"5", "", ""}.
-                        lLISTA(lIdx3) &= ",,"
-                        Dim lLINHA() As String = lLISTA(lIdx3).Split(","c)
+                        lENTRADAS(lIdx3) &= ",,"
+                        Dim lLINHA() As String = lENTRADAS(lIdx3).Split(","c)
                         ' Team numbers are 1-based and flag images 0-based, so "5" gives flag
                         ' index 4. mnuBtn1_Click reads this back from column 0 and adds 1 to get
                         ' team 5 again.
@@ -164,7 +163,7 @@ Public Class frmStats
                         If lIdx1 = 0 Then
                             lVALOR = lLINHA(1)
                         Else
-                            lVALOR = translate.Equipas(CInt(Val(lLINHA(0))))
+                            lVALOR = Translate.Equipas(CInt(Val(lLINHA(0))))
                         End If
                         ' The first entry of a category uses template 1 (bold "Equipas"), later
                         ' ones template 2 (regular "Equipas2"). Its selected template sits at the
@@ -184,11 +183,11 @@ Public Class frmStats
                     .DataRows.Add(New Row(0, lTEMPLATEsel, New String() {lLABELS(12 + lIdx3)}))
                     ' Entries longer than two characters are already comma lists of row values.
                     ' Shorter ones are a single number used as the flag index, whose name is taken
-                    ' one higher: "3" shows flag 3 with translate.Equipas(4).
+                    ' one higher: "3" shows flag 3 with Translate.Equipas(4).
                     If lLISTAG(lIdx3).Length > 2 Then
                         .DataRows.Add(New Row(2, lTEMPLATEsel + 2, lLISTAG(lIdx3).Split(","c)))
                     Else
-                        .DataRows.Add(New Row(2, lTEMPLATEsel + 2, New String() {lLISTAG(lIdx3), translate.Equipas(CInt(Val(lLISTAG(lIdx3)) + 1))}))
+                        .DataRows.Add(New Row(2, lTEMPLATEsel + 2, New String() {lLISTAG(lIdx3), Translate.Equipas(CInt(Val(lLISTAG(lIdx3)) + 1))}))
                     End If
 
                     lIdx2 = 2
@@ -228,7 +227,7 @@ Public Class frmStats
                 lNrTEAM = CInt(Val(lLINHA(0)))
                 ' Column 1 holds the flag index (team number minus 1), and mnuBtn1_Click reads it
                 ' for tab 2. Changing the number of templates in init shifts the indices 1 and 3.
-                .DataRows.Add(New Row(1, 3, New String() {lLINHA(1), CStr(lNrTEAM - 1), translate.Equipas(lNrTEAM), lLINHA(2), lLINHA(3), lLINHA(4), lLINHA(5), lLINHA(6)}))
+                .DataRows.Add(New Row(1, 3, New String() {lLINHA(1), CStr(lNrTEAM - 1), Translate.Equipas(lNrTEAM), lLINHA(2), lLINHA(3), lLINHA(4), lLINHA(5), lLINHA(6)}))
             Next
             .EnsureVisible(0)
             .EndInit()
@@ -265,7 +264,7 @@ Public Class frmStats
     End Function
     Private Function getTeamName(ByVal pSIGLA As String) As String
         If pSIGLA.StartsWith("#P") Then Return lLBLstats(CInt(Val(pSIGLA.Substring(2))))
-        Return translate.Equipas(CInt(Val(pSIGLA)))
+        Return Translate.Equipas(CInt(Val(pSIGLA)))
     End Function
     '
     'Substituir o nome de uma equipa na transmissão de resultados

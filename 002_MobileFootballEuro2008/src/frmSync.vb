@@ -258,7 +258,7 @@ Public Class frmSync
 
         gUPDTnews = lstSync.DataRows(0).Item(0).ToString = "1"
         gUPDTjogos = lstSync.DataRows(1).Item(0).ToString = "1"
-        Dim gUPDTaposta As Boolean = lstSync.DataRows(2).Item(0).ToString = "1"
+        Dim pUPDTaposta As Boolean = lstSync.DataRows(2).Item(0).ToString = "1"
 
         lFILES = ""
         syncLocation()
@@ -281,7 +281,7 @@ Public Class frmSync
             Exit Sub
         End If
 
-        If gUPDTaposta Then
+        If pUPDTaposta Then
             syncApostas()
         End If
 

@@ -519,7 +519,7 @@ Public Class frmTeam
         Dim X As Integer = 0
         Dim JOGO() As String
         Dim EQUIPA1, EQUIPA2 As String
-        Dim ROW_SEQ As Integer
+        Dim ROW_TIPO As Integer
         Dim EQUIPApJOGOS() As String = pJOGOS.Split(";")
 
         With alsJogos
@@ -531,13 +531,13 @@ Public Class frmTeam
             For X = 2 To EQUIPApJOGOS.Length - 1
                 If Not EQUIPApJOGOS(X).Equals("") Then
                     JOGO = EQUIPApJOGOS(X).Split(",")
-                    ROW_SEQ = Val(JOGO(0))
+                    ROW_TIPO = Val(JOGO(0))
                     EQUIPA1 = Translate.getTeamName(JOGO(3))
                     EQUIPA2 = Translate.getTeamName(JOGO(4))
                     ' Values longer than two characters are cut to characters 8 and 9, so they
                     ' need at least ten characters.
                     If JOGO(1).Length > 2 Then JOGO(1) = JOGO(1).Substring(8, 2)
-                    .DataRows.Add(New Resco.Controls.Row(ROW_SEQ, lTEMPLATEjogosSEL + ROW_SEQ, New String() {EQUIPA1, JOGO(5), JOGO(6), EQUIPA2, JOGO(1), JOGO(2), JOGO(7), 99, 99}))
+                    .DataRows.Add(New Resco.Controls.Row(ROW_TIPO, lTEMPLATEjogosSEL + ROW_TIPO, New String() {EQUIPA1, JOGO(5), JOGO(6), EQUIPA2, JOGO(1), JOGO(2), JOGO(7), 99, 99}))
 
                 End If
             Next
@@ -617,9 +617,9 @@ Public Class frmTeam
         ' Taps in the 24-pixel title strip are handled in MouseUp, which opens the picker.
         If e.Y < 24 Then Exit Sub
         ' A negative return means no tab was hit, and the current tab is kept.
-        Dim lOLD As Integer = tabsMouseDown(e.X, lTABS, lTABx)
-        If lOLD >= 0 Then
-            lTABid = lOLD
+        Dim lINDEX As Integer = tabsMouseDown(e.X, lTABS, lTABx)
+        If lINDEX >= 0 Then
+            lTABid = lINDEX
         End If
     End Sub
 

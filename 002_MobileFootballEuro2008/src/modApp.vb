@@ -67,7 +67,7 @@ Module modApp
     Public gBRUSHblack As New SolidBrush(Color.Black)
     Public gBRUSHgray As New SolidBrush(Color.DarkGray)
     Public gBRUSHwhite As New SolidBrush(Color.White)
-    Public gBRUSHred As New SolidBrush(Color.FromArgb(102, 102, 102))
+    Public gBRUSHtabs As New SolidBrush(Color.FromArgb(102, 102, 102))
     'strings Util de trabalho e registo 
     '-----------------------------------------------------------------
     Public Const cREGfolder As String = "Software\ObriVel\MobileFootballE2008"

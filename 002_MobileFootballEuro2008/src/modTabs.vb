@@ -35,13 +35,13 @@ Module modTabs
 
         Dim I As Integer, x As Integer = 8
         If pTABid = 0 Then
-            pPANEL.FillRectangle(gBRUSHred, 0, 24, 10, 22)
+            pPANEL.FillRectangle(gBRUSHtabs, 0, 24, 10, 22)
         End If
         For I = 0 To pTABs.Length - 1
             If pTABs(I) <> "" Then
                 If I = pTABid Then
                     w = pPANEL.MeasureString(pTABs(I), gFONTsmallb).Width
-                    pPANEL.FillRectangle(gBRUSHred, x, 24, w + 6, 22)
+                    pPANEL.FillRectangle(gBRUSHtabs, x, 24, w + 6, 22)
                     pPANEL.DrawString(pTABs(I), gFONTsmallb, gBRUSHwhite, x + 3, 26)
                     ' A selected label 40 px wide advances x by 40 + 6 + 12 = 58.
                     x += w + 6 + 12
@@ -56,20 +56,20 @@ Module modTabs
                 pTABx(I) = x
             End If
         Next
-        pPANEL.FillRectangle(gBRUSHred, 0, 42, 800, 4)
+        pPANEL.FillRectangle(gBRUSHtabs, 0, 42, 800, 4)
     End Sub
 
     Public Sub tabsPaintEx(ByVal pPANEL As Graphics, ByVal pTABid As Integer, ByVal pTABs() As String, ByRef pTABx() As Integer)
         Dim w As Integer, f As Integer = 0
         Dim I As Integer, x As Integer = 8
         If pTABid = 0 Then
-            pPANEL.FillRectangle(gBRUSHred, 0, 24, 10, 22)
+            pPANEL.FillRectangle(gBRUSHtabs, 0, 24, 10, 22)
         End If
         For I = 0 To pTABs.Length - 1
             If pTABs(I) <> "" Then
                 If I = pTABid Then
                     w = pPANEL.MeasureString(pTABs(I), gFONTsmallb).Width
-                    pPANEL.FillRectangle(gBRUSHred, x, 24, w + 6, 22)
+                    pPANEL.FillRectangle(gBRUSHtabs, x, 24, w + 6, 22)
                     pPANEL.DrawString(pTABs(I), gFONTsmallb, gBRUSHwhite, x + 3, 26)
                     x += w + 6 + 12
                 Else
@@ -85,7 +85,7 @@ Module modTabs
                 pTABx(I) = x
             End If
         Next
-        pPANEL.FillRectangle(gBRUSHred, 0, 42, 800, 4)
+        pPANEL.FillRectangle(gBRUSHtabs, 0, 42, 800, 4)
 
     End Sub
 

@@ -225,14 +225,14 @@ Public Class JobTests
                                    f.mnuBtn1.PerformClick()
                                    Assert.Equal({7, "Portugal"}, {gMINIliga.USERid, f.lblEquipa.Text})
 
-                                   Key(f, "frmAposta_KeyDown", Keys.F8)
+                                   Key(f, "frmApostas_KeyDown", Keys.F8)
                                    Assert.Equal({"Suíça - República Checa", "2 - 0", "3", "Adepto" & vbLf & "Amigo"}, {0, 1, 2, 3}.Select(Function(c) f.alsLista.DataRows(0).StringData(c)))
-                                   Key(f, "frmAposta_KeyDown", Keys.F9)
+                                   Key(f, "frmApostas_KeyDown", Keys.F9)
                                    Assert.Equal({"Espanha", "Portugal"}, Texts(f.alsHall, 2).Skip(2).Take(2))
                                    Assert.Equal(2, f.alsHall.DataRows(3).TemplateIndex)
 
-                                   Key(f, "frmAposta_KeyDown", Keys.F9)
-                                   Key(f, "frmAposta_KeyDown", Keys.F8)
+                                   Key(f, "frmApostas_KeyDown", Keys.F9)
+                                   Key(f, "frmApostas_KeyDown", Keys.F8)
                                    Assert.Equal({"Portugal", "República Checa"}, Texts(f.alsJogos, 0))
                                    For Each c As Char In "2103"
                                        Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs(c))
@@ -260,8 +260,8 @@ Public Class JobTests
                                        Run(f, "pnlKeyb_MouseUp", f.pnlKeyb, New MouseEventArgs(MouseButtons.Left, 1, vX, 10, 0))
                                    Next
                                    ' The typed score and the cursor stay through a visit to the bets list.
-                                   Key(f, "frmAposta_KeyDown", Keys.F8)
-                                   Key(f, "frmAposta_KeyDown", Keys.F8)
+                                   Key(f, "frmApostas_KeyDown", Keys.F8)
+                                   Key(f, "frmApostas_KeyDown", Keys.F8)
                                    Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs("1"c))
                                    f.mnuBtn1.PerformClick()
                                End Sub)
@@ -280,7 +280,7 @@ Public Class JobTests
                                    f.txtPass.Text = "euro2008"
                                    f.mnuBtn1.PerformClick()
                                    Run(f, "frmApostas_KeyPress", f, New KeyPressEventArgs("2"c))
-                                   Key(f, "frmAposta_KeyDown", Keys.Enter)
+                                   Key(f, "frmApostas_KeyDown", Keys.Enter)
                                    Assert.True(f.Visible)
                                End Sub)
         Assert.False(File.Exists(Path.Combine(AppData, "Apostas.dat")))
