@@ -267,7 +267,7 @@ Public Class translateClass
         Me.langCount = iCount
 
         ' The stored id must be below the array length, or the id setter throws.
-        Me.id = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Lang", 0)
+        Me.id = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Lang", 0)
         If Me.id <> 0 Then
             Me.Load()
         Else

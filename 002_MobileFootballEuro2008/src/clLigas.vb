@@ -104,7 +104,7 @@ Public Class clLigas
         If ID < 0 Or ID > 1 Then ID = 0
 
         Nome = ligaNome(ID)
-        Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Liga", ID)
+        Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "Liga", ID)
 
         If pLIGAidx = 0 Then
             Tipo = 0

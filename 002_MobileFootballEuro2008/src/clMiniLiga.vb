@@ -19,13 +19,13 @@ Public Class clMiniLiga
     Public Changed As Boolean = False
 
     Public Sub New()
-        USERid = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.ID", 0)
-        EQUIPAid = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.EQUIPAID", 0)
-        USERname = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.USER", "")
-        USERpasswd = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS", "")
-        USERnome = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.NOME", "")
-        USERequipa = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.EQUIPA", "")
-        AEnviar = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.AEnviar", "")
+        USERid = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "ML.ID", 0)
+        EQUIPAid = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "ML.EQUIPAID", 0)
+        USERname = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.USER", "")
+        USERpasswd = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.PASS", "")
+        USERnome = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.NOME", "")
+        USERequipa = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.EQUIPA", "")
+        AEnviar = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar", "")
     End Sub
     Public Sub Load()
         If Raw = "" Then
@@ -43,7 +43,7 @@ Public Class clMiniLiga
     Public Sub Save()
 
         fileWriteString(FILENAME, Raw)
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.AEnviar", AEnviar)
+        Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar", AEnviar)
 
 
         Changed = False
@@ -68,14 +68,14 @@ Public Class clMiniLiga
     Public Function checkUser(ByVal pNOME As String, ByVal pPASSWORD As String) As Integer
         USERname = pNOME
         USERpasswd = pPASSWORD
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.USER", USERname)
+        Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.USER", USERname)
         ' The password is kept in memory only, and one stored before is removed.
-        Registry.DelValue(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.PASS")
-        Dim URL As String = "http://www.obrivel.net/mf/login.aspx?username=" & Uri.EscapeDataString(pNOME) & "&password=" & Uri.EscapeDataString(pPASSWORD) & "&appid=" & gAPPid & "&so=wm"
+        Registry.DelValue(Registry.RootKey.LocalMachine, cREGfolder, "ML.PASS")
+        Dim vURL As String = URL & "login.aspx?username=" & Uri.EscapeDataString(pNOME) & "&password=" & Uri.EscapeDataString(pPASSWORD) & "&appid=" & gAPPid & "&so=wm"
         If gSMARTPHONE Then
-            URL = URL & "standard"
+            vURL = vURL & "standard"
         End If
-        Dim results = httpRead(URL, "UTF-8")
+        Dim results = httpRead(vURL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return 0
         End If
@@ -85,15 +85,15 @@ Public Class clMiniLiga
         USERequipa = US(2)
 
         EQUIPAid = Val(US(3))
-        Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.ID", USERid)
-        Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.EQUIPAID", EQUIPAid)
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.NOME", USERnome)
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.EQUIPA", USERequipa)
+        Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "ML.ID", USERid)
+        Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "ML.EQUIPAID", EQUIPAid)
+        Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.NOME", USERnome)
+        Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.EQUIPA", USERequipa)
         Return USERid
     End Function
     Public Function sendAposta(ByVal pJOGOid As Integer, ByVal pGOLOS1 As String, ByVal pGOLOS2 As String) As Boolean
-        Dim URL As String = "http://www.obrivel.net/mf/aposta.aspx?userID=" & USERid & "&jogoid=" & pJOGOid & "&golos1=" & pGOLOS1 & "&golos2=" & pGOLOS2
-        Dim results = httpRead(URL, "UTF-8")
+        Dim vURL As String = URL & "aposta.aspx?userID=" & USERid & "&jogoid=" & pJOGOid & "&golos1=" & pGOLOS1 & "&golos2=" & pGOLOS2
+        Dim results = httpRead(vURL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False
         Else
@@ -102,8 +102,8 @@ Public Class clMiniLiga
 
     End Function
     Public Function getHallOfFame() As Boolean
-        Dim URL As String = "http://www.obrivel.net/mf/halloffame.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
-        Dim results = httpRead(URL, "UTF-8")
+        Dim vURL As String = URL & "halloffame.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
+        Dim results = httpRead(vURL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False
         End If
@@ -113,8 +113,8 @@ Public Class clMiniLiga
     End Function
 
     Public Function getListaApostas() As Boolean
-        Dim URL As String = "http://www.obrivel.net/mf/listaApostas.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
-        Dim results = httpRead(URL, "UTF-8")
+        Dim vURL As String = URL & "listaApostas.aspx?idequipa=" & EQUIPAid & "&equipaid=" & EQUIPAid
+        Dim results = httpRead(vURL, "UTF-8")
         If results.StartsWith("ERRO") Then
             Return False
         End If

@@ -14,9 +14,9 @@ Public Class clNews
 
     Public Sub New()
         ''inicializa URL
-        URL = Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "News.URL", URL)
+        URL = Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "News.URL", URL)
         ' Subscribed is set only when the stored value is exactly "1".
-        Subscribed = (Registry.GetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "News.OK", "0") = "1")
+        Subscribed = (Registry.GetString(Registry.RootKey.LocalMachine, cREGfolder, "News.OK", "0") = "1")
     End Sub
 
     Public Sub Load()

@@ -669,7 +669,7 @@ Public Class frmApostas
                 End If
 
                 ' The queue is kept in the registry, so it survives a restart.
-                Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "ML.AEnviar", .AEnviar)
+                Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "ML.AEnviar", .AEnviar)
             End With
 
             Call Me.Close()

@@ -166,12 +166,12 @@ Public Class frmOptions
         If Translate.cid <> Me.cmbLang.SelectedIndex + 1 Then
             Translate.id = Me.cmbLang.SelectedIndex + 1
 
-            Call Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Lang", Translate.cid)
+            Call Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "Lang", Translate.cid)
             ' Translate.Load runs before the league, menu and news reloads so they pick up the new
             ' language.
             Call Translate.Load()
 
-            Call Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "News.URL", Translate.langFeed(Me.cmbLang.SelectedIndex + 1))
+            Call Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "News.URL", Translate.langFeed(Me.cmbLang.SelectedIndex + 1))
 
             'change league lang
             Call gLIGA.init()

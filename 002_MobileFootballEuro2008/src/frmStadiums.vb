@@ -152,7 +152,7 @@ Public Class frmStadiums
 
             '----- ler o ultimo estadio visto -------------------------------------------
             lESTADIOid = Registry.GetInt(Registry.RootKey.LocalMachine, _
-                                    "Software\ObriVel\MobileFootballE2008", "LastEstadio", 0)
+                                    cREGfolder, "LastEstadio", 0)
 
             '-- posicionar a lista
             .SelectedRow = .DataRows(lESTADIOid)
@@ -251,7 +251,7 @@ Public Class frmStadiums
 
         '----- set last selection to registry ------------------------------------------
         Registry.SetInt(Registry.RootKey.LocalMachine, _
-                                "Software\ObriVel\MobileFootballE2008", "LastEstadio", lESTADIO.ID)
+                                cREGfolder, "LastEstadio", lESTADIO.ID)
         '---------------------------------------------------------------------
 
     End Sub

@@ -12,7 +12,7 @@ Public Class frmSync
 
     Private Const cURLbase As String = "http://www.sync-server.example/backoffice/files/wm/"
     Private cURLpub As String = "http://www.sync-server.example/backoffice/publ/"
-    Private cURLads As String = "http://www.sync-server.example/backoffice/publ/get" + gAPPid + ".html"
+    Private cURLads As String = cURLpub + "get" + gAPPid + ".html"
     Private Const cURLlocation As String = "http://www.sync-server.example/iplookup/iplookup.aspx"
     Private cURLfiles() As String = New String() {"versoes.html", "comp_gs.html", "stats2008_dat.html", "results_dat.html", _
                                                   "equipas_dat.html", "jogosAmg_dat.html", "jogosApr_dat.html", _
@@ -72,13 +72,13 @@ Public Class frmSync
             Dim pROWtext As String
             If News.Subscribed Then
                 pROWstart = 0
-                pROWtext = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Sync6", 1) & "," & lLABELS(6)
+                pROWtext = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Sync6", 1) & "," & lLABELS(6)
             Else
                 pROWstart = 1
                 pROWtext = "0," & lLABELS(6)
             End If
             .DataRows.Add(New Resco.Controls.Row(pROWstart, pROWstart + 2, pROWtext.Split(",")))
-            pROWtext = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Sync7", 1) & "," & lLABELS(7)
+            pROWtext = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Sync7", 1) & "," & lLABELS(7)
             .DataRows.Add(New Resco.Controls.Row(0, 2, pROWtext.Split(",")))
 
             If gMINIliga.USERid = 0 Then
@@ -86,7 +86,7 @@ Public Class frmSync
                 pROWtext = "0," & lLABELS(8)
             Else
                 pROWstart = 0
-                If gMINIliga.AEnviar <> "" Then pCOUNT = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Sync8", 1)
+                If gMINIliga.AEnviar <> "" Then pCOUNT = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Sync8", 1)
                 pROWtext = pCOUNT & "," & lLABELS(8)
             End If
 
@@ -336,10 +336,10 @@ Public Class frmSync
         'Envia Dados Aparelho
         If gFIRSTtime Then
             gFIRSTtime = False
-            Dim pURL As String = "http://www.sync-server.example/backoffice/files/wm/users" & gAPPid & ".html"
+            Dim pURL As String = cURLbase & "users" & gAPPid & ".html"
             Dim pFILE As String = httpRead(pURL, "windows-1252")
             If Not pFILE.StartsWith("ERRO") Then
-                Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "FirstTime", 0)
+                Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "FirstTime", 0)
             End If
         End If
 
@@ -387,11 +387,11 @@ Public Class frmSync
         Dim i As Integer
         syncUpdate(4)
 
-        Dim pURL As String = "http://www.sync-server.example/backoffice/files/wm/versoes.html"
+        Dim pURL As String = cURLbase & "versoes.html"
         Dim pFILE As String = httpRead(pURL, "windows-1252")
         Dim pNEWfiles As String
         Dim pOLDfiles As String = Registry.GetString(Registry.RootKey.LocalMachine, _
-                "Software\ObriVel\MobileFootballE2008", "syncVers", "001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;|")
+                cREGfolder, "syncVers", "001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;001;|")
 
         ' A version list that cannot be read is reported and changes nothing.
         If pFILE.StartsWith("ERRO") Then lFILES = lFILES & "0" & lLABELS(7) & "|" : Exit Sub
@@ -407,7 +407,7 @@ Public Class frmSync
         If lVERSOESsite(0) > cAPPvers Then
             lNOVAapp = True
             gNEWversion = True
-            Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "NewVersion", 1)
+            Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "NewVersion", 1)
         End If
         pNEWfiles = lVERSOESsite(0) & ";"
 
@@ -490,7 +490,7 @@ Public Class frmSync
         End If
 
         'Update Registry with versions
-        Registry.SetString(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "syncVers", pNEWfiles)
+        Registry.SetString(Registry.RootKey.LocalMachine, cREGfolder, "syncVers", pNEWfiles)
 
     End Sub
 

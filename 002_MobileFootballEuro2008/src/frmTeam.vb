@@ -232,7 +232,7 @@ Public Class frmTeam
         EQUIPAidx = pEQUIPAidx
         If EQUIPAidx < 0 Then
             ' Defaults to team 1 when nothing is stored.
-            EQUIPAidx = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "LastTeam", 1)
+            EQUIPAidx = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "LastTeam", 1)
         End If
 
         If gLIGA.Equipa(EQUIPAidx) Is Nothing Then gLIGA.Equipa(EQUIPAidx) = New clEquipa(EQUIPAidx, True)
@@ -270,7 +270,7 @@ Public Class frmTeam
             End If
         End With
 
-        Registry.SetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "LastTeam", EQUIPAidx)
+        Registry.SetInt(Registry.RootKey.LocalMachine, cREGfolder, "LastTeam", EQUIPAidx)
 
     End Sub
 

@@ -114,7 +114,7 @@ Public Class translateClass
         langCount = iSPLIT
 
         ''Cod Portugal
-        id() = Registry.GetInt(Registry.RootKey.LocalMachine, "Software\ObriVel\MobileFootballE2008", "Lang")
+        id() = Registry.GetInt(Registry.RootKey.LocalMachine, cREGfolder, "Lang")
 
         ''localizado
         Load()
