@@ -25,22 +25,22 @@ Partial Class frmHist
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmHist))
-        Dim lROWset1x19 As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
-        Dim lCELLtextset6x112 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lROWset2x113 As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
-        Dim lCELLimagex114 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
-        Dim lCELLtextset1x115 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLtextset2x116 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLimagex215 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
-        Dim lCELLtextset3x17 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLimagex31 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
-        Dim lCELLtextset4x11 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLimagex414 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
-        Dim lCELLtextset5x17 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lROWset3x13 As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
-        Dim lCELLtextset4x14 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLtextset7x111 As Resco.Controls.TextCell = New Resco.Controls.TextCell
-        Dim lCELLtextset6x15 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim rtemplHeader As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
+        Dim cellTEXTO As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim rtemplEquipas As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
+        Dim cellBANDEIRA1 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
+        Dim cellEQUIPA1 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellRESULTADO As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellBANDEIRA2 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
+        Dim cellEQUIPA2 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellBANDEIRA3 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
+        Dim cellEQUIPA3 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellBANDEIRA4 As Resco.Controls.ImageCell = New Resco.Controls.ImageCell
+        Dim cellEQUIPA4 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim rtemplLinha As Resco.Controls.RowTemplate = New Resco.Controls.RowTemplate
+        Dim cellCAPTION As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellTEXTO1 As Resco.Controls.TextCell = New Resco.Controls.TextCell
+        Dim cellGOLOS As Resco.Controls.TextCell = New Resco.Controls.TextCell
         Me.ilsBand = New System.Windows.Forms.ImageList
         Me.pnlTabs = New System.Windows.Forms.Panel
         Me.mnuHist = New System.Windows.Forms.MainMenu
@@ -99,99 +99,99 @@ Partial Class frmHist
         Me.alsHist.GridColor = System.Drawing.Color.FromArgb(CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer))
         Me.alsHist.Location = New System.Drawing.Point(87, 115)
         Me.alsHist.Size = New System.Drawing.Size(66, 62)
-        lROWset1x19.BackColor = System.Drawing.Color.Gold
-        lCELLtextset6x112.AutoHeight = False
-        lCELLtextset6x112.Bounds = New System.Drawing.Rectangle(2, 1, -1, 20)
-        lCELLtextset6x112.CellSource.ColumnIndex = 0
-        lCELLtextset6x112.Name = "Texto"
-        lCELLtextset6x112.TextFont = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
-        lROWset1x19.CellTemplates.Add(lCELLtextset6x112)
-        lROWset1x19.Height = 20
-        lROWset1x19.Name = "Header"
-        lROWset2x113.BackColor = System.Drawing.Color.White
-        lCELLimagex114.AutoHeight = False
-        lCELLimagex114.Bounds = New System.Drawing.Rectangle(4, 3, 18, 12)
-        lCELLimagex114.CellSource.ColumnIndex = 0
-        lCELLimagex114.ImageList = Me.ilsBand
-        lCELLimagex114.Name = "Bandeira1"
-        lCELLtextset1x115.AutoHeight = True
-        lCELLtextset1x115.Bounds = New System.Drawing.Rectangle(26, 1, -1, 16)
-        lCELLtextset1x115.CellSource.ColumnIndex = 1
-        lCELLtextset1x115.Name = "Equipa1"
-        lCELLtextset1x115.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        lCELLtextset2x116.Alignment = Resco.Controls.Alignment.MiddleCenter
-        lCELLtextset2x116.AutoHeight = False
-        lCELLtextset2x116.BackColor = System.Drawing.Color.FromArgb(CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer))
-        lCELLtextset2x116.Bounds = New System.Drawing.Rectangle(180, 3, -1, 30)
-        lCELLtextset2x116.CellSource.ColumnIndex = 2
-        lCELLtextset2x116.ForeColor = System.Drawing.Color.Black
-        lCELLtextset2x116.Name = "Resultado"
-        lCELLtextset2x116.TextFont = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold)
-        lCELLimagex215.AutoHeight = False
-        lCELLimagex215.Bounds = New System.Drawing.Rectangle(4, 19, 18, 12)
-        lCELLimagex215.CellSource.ColumnIndex = 3
-        lCELLimagex215.ImageList = Me.ilsBand
-        lCELLimagex215.Name = "Bandeira2"
-        lCELLtextset3x17.AutoHeight = True
-        lCELLtextset3x17.Bounds = New System.Drawing.Rectangle(26, 17, -1, 16)
-        lCELLtextset3x17.CellSource.ColumnIndex = 4
-        lCELLtextset3x17.Name = "Equipa2"
-        lCELLtextset3x17.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
-        lCELLimagex31.AutoHeight = False
-        lCELLimagex31.Bounds = New System.Drawing.Rectangle(4, 35, 18, 12)
-        lCELLimagex31.CellSource.ColumnIndex = 5
-        lCELLimagex31.ImageList = Me.ilsBand
-        lCELLimagex31.Name = "Bandeira3"
-        lCELLtextset4x11.AutoHeight = True
-        lCELLtextset4x11.Bounds = New System.Drawing.Rectangle(26, 33, -1, 16)
-        lCELLtextset4x11.CellSource.ColumnIndex = 6
-        lCELLtextset4x11.Name = "Equipa3"
-        lCELLtextset4x11.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
-        lCELLimagex414.AutoHeight = False
-        lCELLimagex414.Bounds = New System.Drawing.Rectangle(4, 51, 18, 12)
-        lCELLimagex414.CellSource.ColumnIndex = 7
-        lCELLimagex414.ImageList = Me.ilsBand
-        lCELLimagex414.Name = "Bandeira4"
-        lCELLtextset5x17.AutoHeight = True
-        lCELLtextset5x17.Bounds = New System.Drawing.Rectangle(26, 49, -1, 16)
-        lCELLtextset5x17.CellSource.ColumnIndex = 8
-        lCELLtextset5x17.Name = "Equipa4"
-        lCELLtextset5x17.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
-        lROWset2x113.CellTemplates.Add(lCELLimagex114)
-        lROWset2x113.CellTemplates.Add(lCELLtextset1x115)
-        lROWset2x113.CellTemplates.Add(lCELLtextset2x116)
-        lROWset2x113.CellTemplates.Add(lCELLimagex215)
-        lROWset2x113.CellTemplates.Add(lCELLtextset3x17)
-        lROWset2x113.CellTemplates.Add(lCELLimagex31)
-        lROWset2x113.CellTemplates.Add(lCELLtextset4x11)
-        lROWset2x113.CellTemplates.Add(lCELLimagex414)
-        lROWset2x113.CellTemplates.Add(lCELLtextset5x17)
-        lROWset2x113.ForeColor = System.Drawing.Color.Black
-        lROWset2x113.Height = 65
-        lROWset2x113.Name = "Equipas"
-        lCELLtextset4x14.AutoHeight = True
-        lCELLtextset4x14.Bounds = New System.Drawing.Rectangle(4, 0, -1, 16)
-        lCELLtextset4x14.CellSource.ColumnIndex = 0
-        lCELLtextset4x14.Name = "Caption"
-        lCELLtextset4x14.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
-        lCELLtextset7x111.AutoHeight = True
-        lCELLtextset7x111.Bounds = New System.Drawing.Rectangle(4, 14, -1, 16)
-        lCELLtextset7x111.CellSource.ColumnIndex = 1
-        lCELLtextset7x111.Name = "Texto"
-        lCELLtextset7x111.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
-        lCELLtextset6x15.AutoHeight = False
-        lCELLtextset6x15.Bounds = New System.Drawing.Rectangle(174, 14, -1, 16)
-        lCELLtextset6x15.CellSource.ColumnIndex = 2
-        lCELLtextset6x15.Name = "Golos"
-        lCELLtextset6x15.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
-        lROWset3x13.CellTemplates.Add(lCELLtextset4x14)
-        lROWset3x13.CellTemplates.Add(lCELLtextset7x111)
-        lROWset3x13.CellTemplates.Add(lCELLtextset6x15)
-        lROWset3x13.Height = 32
-        lROWset3x13.Name = "Linha"
-        Me.alsHist.Templates.Add(lROWset1x19)
-        Me.alsHist.Templates.Add(lROWset2x113)
-        Me.alsHist.Templates.Add(lROWset3x13)
+        rtemplHeader.BackColor = System.Drawing.Color.Gold
+        cellTEXTO.AutoHeight = False
+        cellTEXTO.Bounds = New System.Drawing.Rectangle(2, 1, -1, 20)
+        cellTEXTO.CellSource.ColumnIndex = 0
+        cellTEXTO.Name = "Texto"
+        cellTEXTO.TextFont = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Bold)
+        rtemplHeader.CellTemplates.Add(cellTEXTO)
+        rtemplHeader.Height = 20
+        rtemplHeader.Name = "Header"
+        rtemplEquipas.BackColor = System.Drawing.Color.White
+        cellBANDEIRA1.AutoHeight = False
+        cellBANDEIRA1.Bounds = New System.Drawing.Rectangle(4, 3, 18, 12)
+        cellBANDEIRA1.CellSource.ColumnIndex = 0
+        cellBANDEIRA1.ImageList = Me.ilsBand
+        cellBANDEIRA1.Name = "Bandeira1"
+        cellEQUIPA1.AutoHeight = True
+        cellEQUIPA1.Bounds = New System.Drawing.Rectangle(26, 1, -1, 16)
+        cellEQUIPA1.CellSource.ColumnIndex = 1
+        cellEQUIPA1.Name = "Equipa1"
+        cellEQUIPA1.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        cellRESULTADO.Alignment = Resco.Controls.Alignment.MiddleCenter
+        cellRESULTADO.AutoHeight = False
+        cellRESULTADO.BackColor = System.Drawing.Color.FromArgb(CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer), CType(CType(232, Byte), Integer))
+        cellRESULTADO.Bounds = New System.Drawing.Rectangle(180, 3, -1, 30)
+        cellRESULTADO.CellSource.ColumnIndex = 2
+        cellRESULTADO.ForeColor = System.Drawing.Color.Black
+        cellRESULTADO.Name = "Resultado"
+        cellRESULTADO.TextFont = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Bold)
+        cellBANDEIRA2.AutoHeight = False
+        cellBANDEIRA2.Bounds = New System.Drawing.Rectangle(4, 19, 18, 12)
+        cellBANDEIRA2.CellSource.ColumnIndex = 3
+        cellBANDEIRA2.ImageList = Me.ilsBand
+        cellBANDEIRA2.Name = "Bandeira2"
+        cellEQUIPA2.AutoHeight = True
+        cellEQUIPA2.Bounds = New System.Drawing.Rectangle(26, 17, -1, 16)
+        cellEQUIPA2.CellSource.ColumnIndex = 4
+        cellEQUIPA2.Name = "Equipa2"
+        cellEQUIPA2.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        cellBANDEIRA3.AutoHeight = False
+        cellBANDEIRA3.Bounds = New System.Drawing.Rectangle(4, 35, 18, 12)
+        cellBANDEIRA3.CellSource.ColumnIndex = 5
+        cellBANDEIRA3.ImageList = Me.ilsBand
+        cellBANDEIRA3.Name = "Bandeira3"
+        cellEQUIPA3.AutoHeight = True
+        cellEQUIPA3.Bounds = New System.Drawing.Rectangle(26, 33, -1, 16)
+        cellEQUIPA3.CellSource.ColumnIndex = 6
+        cellEQUIPA3.Name = "Equipa3"
+        cellEQUIPA3.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        cellBANDEIRA4.AutoHeight = False
+        cellBANDEIRA4.Bounds = New System.Drawing.Rectangle(4, 51, 18, 12)
+        cellBANDEIRA4.CellSource.ColumnIndex = 7
+        cellBANDEIRA4.ImageList = Me.ilsBand
+        cellBANDEIRA4.Name = "Bandeira4"
+        cellEQUIPA4.AutoHeight = True
+        cellEQUIPA4.Bounds = New System.Drawing.Rectangle(26, 49, -1, 16)
+        cellEQUIPA4.CellSource.ColumnIndex = 8
+        cellEQUIPA4.Name = "Equipa4"
+        cellEQUIPA4.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        rtemplEquipas.CellTemplates.Add(cellBANDEIRA1)
+        rtemplEquipas.CellTemplates.Add(cellEQUIPA1)
+        rtemplEquipas.CellTemplates.Add(cellRESULTADO)
+        rtemplEquipas.CellTemplates.Add(cellBANDEIRA2)
+        rtemplEquipas.CellTemplates.Add(cellEQUIPA2)
+        rtemplEquipas.CellTemplates.Add(cellBANDEIRA3)
+        rtemplEquipas.CellTemplates.Add(cellEQUIPA3)
+        rtemplEquipas.CellTemplates.Add(cellBANDEIRA4)
+        rtemplEquipas.CellTemplates.Add(cellEQUIPA4)
+        rtemplEquipas.ForeColor = System.Drawing.Color.Black
+        rtemplEquipas.Height = 65
+        rtemplEquipas.Name = "Equipas"
+        cellCAPTION.AutoHeight = True
+        cellCAPTION.Bounds = New System.Drawing.Rectangle(4, 0, -1, 16)
+        cellCAPTION.CellSource.ColumnIndex = 0
+        cellCAPTION.Name = "Caption"
+        cellCAPTION.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
+        cellTEXTO1.AutoHeight = True
+        cellTEXTO1.Bounds = New System.Drawing.Rectangle(4, 14, -1, 16)
+        cellTEXTO1.CellSource.ColumnIndex = 1
+        cellTEXTO1.Name = "Texto"
+        cellTEXTO1.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        cellGOLOS.AutoHeight = False
+        cellGOLOS.Bounds = New System.Drawing.Rectangle(174, 14, -1, 16)
+        cellGOLOS.CellSource.ColumnIndex = 2
+        cellGOLOS.Name = "Golos"
+        cellGOLOS.TextFont = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular)
+        rtemplLinha.CellTemplates.Add(cellCAPTION)
+        rtemplLinha.CellTemplates.Add(cellTEXTO1)
+        rtemplLinha.CellTemplates.Add(cellGOLOS)
+        rtemplLinha.Height = 32
+        rtemplLinha.Name = "Linha"
+        Me.alsHist.Templates.Add(rtemplHeader)
+        Me.alsHist.Templates.Add(rtemplEquipas)
+        Me.alsHist.Templates.Add(rtemplLinha)
         '
         'frmHist
         '
