@@ -10,7 +10,6 @@ Imports Microsoft.Win32
 
 Imports Resco.Controls
 
-Imports MobileFootballEuro2008.modApp.Translate
 Imports MobileFootballEuro2008.mAdvancedList
 
 

@@ -191,8 +191,7 @@ Module modApp
         ' On a parse failure the result stays at its default, Date.MinValue, and no error is
         ' raised. Parsing follows the device culture.
         Try
-            Dim vDATA As Date = CDate(pDATA)
-            cData = vDATA
+            cData = CDate(pDATA)
         Catch e As Exception
         End Try
     End Function
@@ -208,8 +207,7 @@ Module modApp
 
     Public Function formatDate(ByVal pDATA As String, ByVal pFORMATO As String) As String
         Try
-            Dim vDATA As Date = CDate(pDATA)
-            Return formatDate(vDATA, pFORMATO)
+            Return formatDate(CDate(pDATA), pFORMATO)
         Catch e As Exception
             ' Text that is not a date is returned unchanged.
             Return pDATA
@@ -239,12 +237,10 @@ Module modApp
 
     End Function
     Public Function formatDateLocal(ByVal pDATA As String, ByVal pHORA As String) As String
-        Dim vDATAhora As Date = cData(pDATA & " " & pHORA)
-        Return formatDateLocal(vDATAhora)
+        Return formatDateLocal(cData(pDATA & " " & pHORA))
     End Function
     Public Function formatDateLocal(ByVal pDATAeHORA As String) As String
-        Dim vDATAhora As Date = cData(pDATAeHORA)
-        Return formatDateLocal(vDATAhora)
+        Return formatDateLocal(cData(pDATAeHORA))
     End Function
     Public Function formatDateLocal(ByVal pDATA As Date) As String
         ' Shifts server time by gCNFdiff whole hours, so 20:45 with a diff of 1 gives 21:45. An
