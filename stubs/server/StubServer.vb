@@ -49,7 +49,9 @@ Public Module StubServer
 
     Private Sub Answer(ByVal pSTREAM As NetworkStream, ByVal pFOLDER As String)
         Dim vREADER As New StreamReader(pSTREAM, Encoding.ASCII)
-        Dim vREQUEST() As String = vREADER.ReadLine().Split(" "c)
+        Dim vFIRST As String = vREADER.ReadLine()
+        If vFIRST Is Nothing Then Exit Sub ' closed before a request line: nothing to answer
+        Dim vREQUEST() As String = vFIRST.Split(" "c)
         Dim vHOST As String = ""
         Dim vLINE As String = vREADER.ReadLine()
         While Not String.IsNullOrEmpty(vLINE)
