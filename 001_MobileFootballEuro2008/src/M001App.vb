@@ -83,7 +83,6 @@ Public Sub fileWriteString(ByVal pFILEname As String, ByRef tCONTEUDO As String)
         tSTREAM.Write(tCONTEUDO)
         tSTREAM.Flush()
         tSTREAM.Close()
-        tFILE.Close()
     Catch e As Exception
     Finally
         If Not tFILE Is Nothing Then tFILE.Close()

@@ -304,7 +304,6 @@ Module modApp
             vSW.Write(tCONTEUDO)
             vSW.Flush()
             vSW.Close()
-            vFILE.Close()
         Catch e As Exception
         Finally
             If Not vFILE Is Nothing Then vFILE.Close()
@@ -385,7 +384,6 @@ Module modApp
             Dim reader As Stream = myResponse.GetResponseStream()
             vBITMAP = New Bitmap(reader)
             reader.Close()
-            myResponse.Close()
 
             Return vBITMAP
         Catch ex As Net.WebException
@@ -434,7 +432,6 @@ Module modApp
             vREADER.Close()
             vENC = Nothing
             vSTREAM.Close()
-            vRESPONSE.Close()
 
             Return vRESULT.ToString
         Catch e1 As Net.WebException
